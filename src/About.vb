@@ -19,7 +19,7 @@ Public Class About
         lblInfo.Text &= "Version 5.0.7" & vbCrLf
         lblInfo.Text &= "Copyright © 2001-2009" & vbCrLf
         lblInfo.Text &= "QuareNo, LLC" & vbCrLf & vbCrLf
-        lblInfo.Text &= "User: " & owner_name & vbCrLf
+        lblInfo.Text &= "User: " & get_owner_name() & vbCrLf
         If registered = True Then
             lblInfo.Text &= "Code: " & regCode
         Else

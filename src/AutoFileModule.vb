@@ -195,7 +195,7 @@ Module AutoFileModule
         Return _
             Format(Year(Now), "0000") & _
             Format(Month(Now), "00") & _
-            Format(Day(Now), "00") & _
+            Format(DateAndTime.Day(Now), "00") & _
             Format(Hour(Now), "00") & _
             Format(Minute(Now), "00") & _
             Format(Second(Now), "00") & _

@@ -77,7 +77,7 @@ Module CommonModule01
         ErrorMessage.Append(s)
         ErrorMessage.Append(MyError.StackTrace)
         ErrorMessage.Append(ControlChars.CrLf & ControlChars.CrLf & "If you continue to get this error, check online for support at:" & ControlChars.CrLf & "http://" & website & ControlChars.CrLf & ControlChars.CrLf & "If a solution cannot be found online, then e-mail tech support at:" & ControlChars.CrLf & support_email & ".")
-        ErrorMessage.Append(ControlChars.CrLf & ControlChars.CrLf & "When you contact support, please attach and send this file:" & ControlChars.CrLf & Path.GetDirectoryName([Assembly].GetExecutingAssembly().GetName().CodeBase) & "\errorlog-wm.txt")
+        ErrorMessage.Append(ControlChars.CrLf & ControlChars.CrLf & "When you contact support, please attach and send this file:" & ControlChars.CrLf & Path.GetDirectoryName([Assembly].GetExecutingAssembly().Location) & "\errorlog-wm.txt")
         ' The report is logged before the message box, because the box blocks until it is closed.
         CommonModule01.LogError(ErrorMessage.ToString)
         MessageBox.Show(ErrorMessage.ToString, "Error Exception Occurred")
@@ -85,7 +85,7 @@ Module CommonModule01
     Public Sub LogError(ByVal message As String)
 
         ' CreateText overwrites the file, so it holds only the latest error.
-        Using writer As StreamWriter = File.CreateText(Path.GetDirectoryName([Assembly].GetExecutingAssembly().GetName().CodeBase) & "\errorlog-wm.txt")
+        Using writer As StreamWriter = File.CreateText(Path.GetDirectoryName([Assembly].GetExecutingAssembly().Location) & "\errorlog-wm.txt")
             writer.WriteLine("Application: AutoFile Plus" & ControlChars.CrLf)
             If registered Then
                 writer.WriteLine("User ID: " + get_owner_name())
@@ -119,18 +119,18 @@ Module CommonModule01
             File.Delete(linkpath)
         End If
         Dim dbpath As String
-        dbpath = Path.GetDirectoryName([Assembly].GetExecutingAssembly().GetName().CodeBase) & "\AutoFilePlus.sdf"
+        dbpath = Path.GetDirectoryName([Assembly].GetExecutingAssembly().Location) & "\AutoFilePlus.sdf"
         ' The database is expected in the program folder. A copy found in either legacy folder is
         ' moved there first, and data_path is then set to that folder with a trailing backslash.
         If File.Exists(dbpath) Then
-            Registry.SetValue("HKEY_CURRENT_USER\Software\QuareNo\AutoFile", "data_path", Path.GetDirectoryName([Assembly].GetExecutingAssembly().GetName().CodeBase) & "\")
+            Registry.SetValue("HKEY_CURRENT_USER\Software\QuareNo\AutoFile", "data_path", Path.GetDirectoryName([Assembly].GetExecutingAssembly().Location) & "\")
         Else
             dbpath = "\Program Files\AutoFile\AutoFilePlus.sdf"
             If File.Exists(dbpath) Then
-                File.Move(dbpath, Path.GetDirectoryName([Assembly].GetExecutingAssembly().GetName().CodeBase) & "\AutoFilePlus.sdf")
-                dbpath = Path.GetDirectoryName([Assembly].GetExecutingAssembly().GetName().CodeBase) & "\AutoFilePlus.sdf"
+                File.Move(dbpath, Path.GetDirectoryName([Assembly].GetExecutingAssembly().Location) & "\AutoFilePlus.sdf")
+                dbpath = Path.GetDirectoryName([Assembly].GetExecutingAssembly().Location) & "\AutoFilePlus.sdf"
                 If File.Exists(dbpath) Then
-                    Registry.SetValue("HKEY_CURRENT_USER\Software\QuareNo\AutoFile", "data_path", Path.GetDirectoryName([Assembly].GetExecutingAssembly().GetName().CodeBase) & "\")
+                    Registry.SetValue("HKEY_CURRENT_USER\Software\QuareNo\AutoFile", "data_path", Path.GetDirectoryName([Assembly].GetExecutingAssembly().Location) & "\")
                 Else
                     MsgBox("Device database not found at: " & dbpath, MsgBoxStyle.OkOnly, "Database Missing")
                     ' An empty data_path records that no database was found.
@@ -140,17 +140,17 @@ Module CommonModule01
             Else
                 dbpath = "\Programme\AutoFile\AutoFilePlus.sdf"
                 If File.Exists(dbpath) Then
-                    File.Move(dbpath, Path.GetDirectoryName([Assembly].GetExecutingAssembly().GetName().CodeBase) & "\AutoFilePlus.sdf")
-                    dbpath = Path.GetDirectoryName([Assembly].GetExecutingAssembly().GetName().CodeBase) & "\AutoFilePlus.sdf"
+                    File.Move(dbpath, Path.GetDirectoryName([Assembly].GetExecutingAssembly().Location) & "\AutoFilePlus.sdf")
+                    dbpath = Path.GetDirectoryName([Assembly].GetExecutingAssembly().Location) & "\AutoFilePlus.sdf"
                     If File.Exists(dbpath) Then
-                        Registry.SetValue("HKEY_CURRENT_USER\Software\QuareNo\AutoFile", "data_path", Path.GetDirectoryName([Assembly].GetExecutingAssembly().GetName().CodeBase) & "\")
+                        Registry.SetValue("HKEY_CURRENT_USER\Software\QuareNo\AutoFile", "data_path", Path.GetDirectoryName([Assembly].GetExecutingAssembly().Location) & "\")
                     Else
                         MsgBox("Device database not found at: " & dbpath, MsgBoxStyle.OkOnly, "Database Missing")
                         Registry.SetValue("HKEY_CURRENT_USER\Software\QuareNo\AutoFile", "data_path", "")
                         Application.Exit()
                     End If
                 Else
-                    dbpath = Path.GetDirectoryName([Assembly].GetExecutingAssembly().GetName().CodeBase) & "\AutoFilePlus.sdf"
+                    dbpath = Path.GetDirectoryName([Assembly].GetExecutingAssembly().Location) & "\AutoFilePlus.sdf"
                     MsgBox("Device database not found at: " & dbpath, MsgBoxStyle.OkOnly, "Database Missing")
                     Registry.SetValue("HKEY_CURRENT_USER\Software\QuareNo\AutoFile", "data_path", "")
                     Application.Exit()
@@ -242,7 +242,7 @@ Module CommonModule01
             End If
             ' The date is packed as yyyymmdd, e.g. 20240315, so a later calendar day always gives
             ' a larger number.
-            Dim dd2 As Integer = Format(Year(Now), "0000") & Format(Month(Now), "00") & Format(Day(Now), "00")
+            Dim dd2 As Integer = Format(Year(Now), "0000") & Format(Month(Now), "00") & Format(DateAndTime.Day(Now), "00")
             Dim diff As Integer = dd2 - lastuse
             ' The register form appears at most once per calendar day, on the first call of a new
             ' day.
@@ -295,7 +295,7 @@ Module CommonModule01
                 ' The trial ends 14 days from today, with February always counted as 28 days. On
                 ' Jan 25 that gives 39 > 31, so "02/08/yyyy"; on Dec 20 it rolls to "01/03" of the
                 ' next year.
-                Dim dt As Integer = Day(Now) + 14
+                Dim dt As Integer = DateAndTime.Day(Now) + 14
                 Dim mo As Integer
                 Dim yy As Integer
                 If (dt > mo_days(Month(Now) - 1)) Then
@@ -326,19 +326,19 @@ Module CommonModule01
                 expired = True
                 ' The year is never compared; the trial counts as live only in one of the three
                 ' month and day cases below.
-                If (year1 = Month(Now)) And (day1 >= Day(Now)) Then
+                If (year1 = Month(Now)) And (day1 >= DateAndTime.Day(Now)) Then
                     expired = False
                     Exit Sub
                 Else
 
                     'same day next month
-                    If (year1 > 1) And (year1 = Month(Now) + 1) And (day1 <= Day(Now)) Then
+                    If (year1 > 1) And (year1 = Month(Now) + 1) And (day1 <= DateAndTime.Day(Now)) Then
                         expired = False
                         Exit Sub
                     End If
 
                     'same day/month next year (i.e. Dec -> Jan)
-                    If (year1 = 1) And (Month(Now) = 12) And (day1 <= Day(Now)) Then
+                    If (year1 = 1) And (Month(Now) = 12) And (day1 <= DateAndTime.Day(Now)) Then
                         expired = False
                         Exit Sub
                     End If
@@ -382,11 +382,11 @@ Module CommonModule01
         Return owner
     End Function
     Public Sub remove_winmob_v4_files()
-        Dim cr_file As String = Path.GetDirectoryName([Assembly].GetExecutingAssembly().GetName().CodeBase) & "\AutoFile.CCE"
+        Dim cr_file As String = Path.GetDirectoryName([Assembly].GetExecutingAssembly().Location) & "\AutoFile.CCE"
         If File.Exists(cr_file) Then
             File.Delete(cr_file)
         End If
-        cr_file = Path.GetDirectoryName([Assembly].GetExecutingAssembly().GetName().CodeBase) & "\SetupDLL.DAT"
+        cr_file = Path.GetDirectoryName([Assembly].GetExecutingAssembly().Location) & "\SetupDLL.DAT"
         If File.Exists(cr_file) Then
             File.Delete(cr_file)
         End If
