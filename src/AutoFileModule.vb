@@ -724,9 +724,9 @@ Module AutoFileModule
             Dim key As String = "[Key]"
 
             tempCom.Connection = conn
-            ' Memos are matched on their title and vehicles on their name, not on a key column.
+            ' Memos are matched on their title and vehicles on their VehID, not on a key column.
             If MainTable = "AutoFileMemo" Then key = "[Title]"
-            If MainTable = "AutoFileVeh" Then key = "[Name]"
+            If MainTable = "AutoFileVeh" Then key = "[VehID]"
             tempCom.CommandText = "SELECT * FROM " & MainTable & " WHERE REC_STATUS <> 2 AND " & key & "='" & tempkey & "'"
 
             Dim tempRdr As SqlCeDataReader = tempCom.ExecuteResultSet(Data.SqlServerCe.ResultSetOptions.Scrollable Or Data.SqlServerCe.ResultSetOptions.Insensitive)

@@ -141,8 +141,8 @@ Public Class MasterList
                 MyMasterService.txtDistance.Text = ""
                 MyMasterService.chkRepeatTime.CheckState = CheckState.Checked
                 MyMasterService.txtTime.Text = ""
-                MyMasterService.cboTime.Text = ""
-                MyMasterService.cboRepeatFrom.Text = "months"
+                MyMasterService.cboTime.Text = "months"
+                MyMasterService.cboRepeatFrom.Text = ""
                 MyMasterService.txtNotes.Text = ""
 
                 MyMasterService.Show()

@@ -170,3 +170,15 @@ Module Harness
         Return result
     End Function
 End Module
+
+Module GridHelpers
+    ''' <summary>Selects the data row whose cell in col reads text, as a click on it does.</summary>
+    Sub SelectRow(ByVal grid As C1.Win.C1FlexGrid.C1FlexGrid, ByVal col As Integer, ByVal text As String)
+        grid.Row = GridText(grid, col).IndexOf(text) + 1
+        Assert.True(grid.Row > 0, "no row reads " & text)
+    End Sub
+
+    Function Items(ByVal combo As ComboBox) As String()
+        Return combo.Items.Cast(Of Object).Select(Function(o) o.ToString).ToArray
+    End Function
+End Module
