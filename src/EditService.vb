@@ -89,9 +89,9 @@ Public Class EditService
         kcKeys(4) = txtOdometer.Text
         kcKeys(5) = txtWarranty.Text
         kcKeys(6) = txtTotal.Text
-        kcKeys(7) = txtLabor.Text
-        kcKeys(8) = txtTax.Text
-        kcKeys(9) = txtParts.Text
+        kcKeys(7) = txtParts.Text
+        kcKeys(8) = txtLabor.Text
+        kcKeys(9) = txtTax.Text
         kcKeys(10) = cboCategory.Text
         kcKeys(11) = cboVendor.Text
         kcKeys(12) = cboPmtType.Text

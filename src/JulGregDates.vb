@@ -18,7 +18,7 @@ Friend Module JulGregDates
 
 
         'assume year month and day are all integers
-        A = Int((Month - 14) / 12)
+        A = Fix((Month - 14) / 12)
 
         Hold = (Int((1461.0! * (Year + 4800 + A)) / 4.0!) + Int((367.0! * (Month - 2 - (12 * A))) / 12.0!) - Int((3.0! * Int((Year + 4900 + A) / 100.0!)) / 4.0!) + (Day) - 32075.0!)
 
