@@ -1,0 +1,58 @@
+Public Class UnitsTests
+    <Fact>
+    Public Sub MetricFuelIsShownConvertedAndStoredInMilesAndGallons()
+        OnUi(Sub()
+                 NewDatabase()
+                 Pref("units_distance", "km")
+                 Pref("units_volume", "Liters")
+                 Pref("units_economy", "L/100km")
+                 Pref("currency_symbol", "€")
+                 Start()
+                 SelectVehicle("Alpha")
+                 Main.btnFuel.PerformClick()
+                 MyList.mnuAdd.PerformClick()
+                 MyEditFuel.dtDate.Value = New Date(2026, 12, 1)
+                 MyEditFuel.txtOdometer.Text = "80467.2"
+                 MyEditFuel.txtTrip.Text = "482.8032"
+                 MyEditFuel.txtQty.Text = "37.85411784"
+                 MyEditFuel.txtCost.Text = "60"
+                 MyEditFuel.mnuSave.PerformClick()
+
+                 Dim stored = Rows("SELECT [Key], Odometer, Trip, Qty FROM AutoFileFuel").Single
+                 Assert.Equal(CarA & "-9949999.920261201", stored(0))
+                 Assert.Equal(50000.0, CDbl(stored(1)), 6)
+                 Assert.Equal(300.0, CDbl(stored(2)), 6)
+                 Assert.Equal(10.0, CDbl(stored(3)), 6)
+                 Assert.Equal({"80467"}, GridText(MyList.c1GridMain, 1))
+                 Assert.Equal({"7.8"}, GridText(MyList.c1GridMain, 2))
+                 Assert.Equal({"37.9"}, GridText(MyList.c1GridMain, 3))
+
+                 MyList.mnuView.PerformClick()
+                 Assert.Contains("Odometer: 080467 km", MyViewer.txtViewer.Text)
+                 Assert.Contains("Trip: 482.8 km", MyViewer.txtViewer.Text)
+                 Assert.Contains("Qty: 37.85 Liters", MyViewer.txtViewer.Text)
+                 Assert.Contains("Cost: €60.00", MyViewer.txtViewer.Text)
+                 Assert.Contains("Economy: 7.8 L/100km", MyViewer.txtViewer.Text)
+             End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub EconomyForEachEconomyAndVolumeUnit()
+        OnUi(Sub()
+                 StartProgram()
+                 Dim cases = {({"L/100km", "miles", "UK gal", "10", "300", "9.4"}),
+                              ({"km/L", "miles", "US gal", "10", "300", "12.8"}),
+                              ({"miles/US gal", "km", "Liters", "40", "500", "29.4"}),
+                              ({"miles/UK gal", "miles", "US gal", "10", "300", "36.0"}),
+                              ({"miles/UK gal", "km", "Liters", "40", "500", "35.3"}),
+                              ({"mpg", "miles", "US gal", "10", "300", "-"}),
+                              ({"miles/US gal", "miles", "US gal", "0", "300", "-"})}
+                 For Each c In cases
+                     units_economy = c(0)
+                     units_distance = c(1)
+                     units_volume = c(2)
+                     Assert.Equal(c(5), calc_econ(CDbl(c(3)), CDbl(c(4))))
+                 Next
+             End Sub)
+    End Sub
+End Class
