@@ -129,34 +129,29 @@ Module Harness
     End Sub
 
     Function Sql(ByVal text As String, ParamArray values() As Object) As Integer
-        Using c As New SqliteConnection("Data Source=" & DatabasePath)
-            c.Open()
-            Using cmd As New SqliteCommand(text, c)
-                For i As Integer = 0 To values.Length - 1
-                    cmd.Parameters.Add(New SqliteParameter("@p" & i, values(i)))
-                Next
-                Return cmd.ExecuteNonQuery()
-            End Using
+        Using c As New SqliteConnection("Data Source=" & DatabasePath), cmd As SqliteCommand = Command(c, text, values)
+            Return cmd.ExecuteNonQuery()
         End Using
+    End Function
+
+    Private Function Command(ByVal c As SqliteConnection, ByVal text As String, ByVal values() As Object) As SqliteCommand
+        c.Open()
+        Dim cmd As New SqliteCommand(text, c)
+        For i As Integer = 0 To values.Length - 1
+            cmd.Parameters.Add(New SqliteParameter("@p" & i, values(i)))
+        Next
+        Return cmd
     End Function
 
     ''' <summary>The rows a query returns, each as its values.</summary>
     Function Rows(ByVal text As String, ParamArray values() As Object) As List(Of Object())
         Dim result As New List(Of Object())
-        Using c As New SqliteConnection("Data Source=" & DatabasePath)
-            c.Open()
-            Using cmd As New SqliteCommand(text, c)
-                For i As Integer = 0 To values.Length - 1
-                    cmd.Parameters.Add(New SqliteParameter("@p" & i, values(i)))
-                Next
-                Using r = cmd.ExecuteReader()
-                    While r.Read()
-                        Dim v(r.FieldCount - 1) As Object
-                        r.GetValues(v)
-                        result.Add(v)
-                    End While
-                End Using
-            End Using
+        Using c As New SqliteConnection("Data Source=" & DatabasePath), cmd As SqliteCommand = Command(c, text, values), r = cmd.ExecuteReader()
+            While r.Read()
+                Dim v(r.FieldCount - 1) As Object
+                r.GetValues(v)
+                result.Add(v)
+            End While
         End Using
         Return result
     End Function

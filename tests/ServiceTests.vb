@@ -1,7 +1,7 @@
 Public Class ServiceTests
     Private Sub ServiceType(ByVal name As String, ByVal distOn As String, ByVal dist As Double, ByVal time As String, ByVal units As String, ByVal fromLast As String)
-        Sql("INSERT INTO AutoFileSTyp (REC_ID,REC_STATUS,[Key],Service,RepeatDistOn,RepeatDist,RepeatTimeOn,RepeatTime,RepeatUnits,FromLast,Notes) VALUES (0,8,@p0,@p1,@p2,@p3,'1',@p4,@p5,@p6,'')",
-            name.ToLower, name, distOn, dist, time, units, fromLast)
+        Sql("INSERT INTO AutoFileSTyp (REC_ID,REC_STATUS,[Key],Service,RepeatDistOn,RepeatDist,RepeatTimeOn,RepeatTime,RepeatUnits,FromLast,Notes) VALUES (0,8,@p0,@p1,@p2,@p3,@p4,@p5,@p6,@p7,@p8)",
+            name.ToLower, name, distOn, dist, "1", time, units, fromLast, "")
     End Sub
 
     Private Sub AddService(ByVal name As String, ByVal day As Date, ByVal odometer As String)
@@ -55,7 +55,7 @@ Public Class ServiceTests
                  Assert.Equal({CarA & "~05510020270610oil change", "Oil Change", "20270610", 55100.0}, Reminders.Single)
 
                  ' "scheduled" counts from the reminder it replaces.
-                 Sql("UPDATE AutoFileSTyp SET FromLast='scheduled'")
+                 Sql("UPDATE AutoFileSTyp SET FromLast=@p0", "scheduled")
                  AddService("Oil Change", New Date(2027, 6, 1), "055000")
                  Assert.Equal({CarA & "~06010020270910oil change", "Oil Change", "20270910", 60100.0}, Reminders.Single)
 

@@ -97,6 +97,18 @@ Public Class Column
     Public Property TextAlign As TextAlignEnum = TextAlignEnum.GeneralCenter
 End Class
 
+Friend Module Counts
+    ' Drops items from the end, or adds new ones, until the list holds count items.
+    Sub SetCount(Of T As New)(ByVal items As List(Of T), ByVal count As Integer)
+        While items.Count > count
+            items.RemoveAt(items.Count - 1)
+        End While
+        While items.Count < count
+            items.Add(New T)
+        End While
+    End Sub
+End Module
+
 Public Class RowCollection
     Private ReadOnly grid As C1FlexGrid
     Friend Items As New List(Of Row)
@@ -110,12 +122,7 @@ Public Class RowCollection
             Return Items.Count
         End Get
         Set(ByVal value As Integer)
-            While Items.Count > value
-                Items.RemoveAt(Items.Count - 1)
-            End While
-            While Items.Count < value
-                Items.Add(New Row)
-            End While
+            SetCount(Items, value)
             grid.Changed()
         End Set
     End Property
@@ -147,12 +154,7 @@ Public Class ColumnCollection
             Return Items.Count
         End Get
         Set(ByVal value As Integer)
-            While Items.Count > value
-                Items.RemoveAt(Items.Count - 1)
-            End While
-            While Items.Count < value
-                Items.Add(New Column)
-            End While
+            SetCount(Items, value)
             grid.Changed()
         End Set
     End Property
