@@ -53,8 +53,7 @@ Partial Class MasterService
         '
         'txtTime
         '
-        Me.txtTime.Anchor = CType(((System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Left) _
-                    Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
+        Me.txtTime.Anchor = CType((System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Left), System.Windows.Forms.AnchorStyles)
         Me.txtTime.Location = New System.Drawing.Point(4, 135)
         Me.txtTime.Name = "txtTime"
         Me.txtTime.Size = New System.Drawing.Size(15, 21)

@@ -13,6 +13,10 @@ Public Class MasterService
         Return currentInstance
     End Function
 
+    Private Sub MasterService_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Load
+        Me.chkRepeatDist.Text = "Repeat every (" & units_distance & "):"
+    End Sub
+
     Private Sub mnuCancel_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuCancel.Click
         Me.Hide()
     End Sub

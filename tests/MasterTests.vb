@@ -148,6 +148,7 @@ Public Class MasterListTests
                  Main.mnuMasterService.PerformClick()
                  MyMasterList.MenuAdd.PerformClick()
                  Assert.Equal("months", MyMasterService.cboTime.Text)
+                 Assert.True(MyMasterService.txtTime.Width > 0, "the repeat-time box has no width")
                  Assert.Equal("", MyMasterService.cboRepeatFrom.Text)
                  MyMasterService.txtMaster.Text = "Oil Change"
                  MyMasterService.txtDistance.Text = "5000"

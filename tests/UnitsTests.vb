@@ -37,6 +37,28 @@ Public Class UnitsTests
     End Sub
 
     <Fact>
+    Public Sub MetricServiceDistanceIsShownInKmAndKeptThroughAnEdit()
+        OnUi(Sub()
+                 NewDatabase()
+                 Pref("units_distance", "km")
+                 Start()
+                 Main.mnuMasterService.PerformClick()
+                 MyMasterList.MenuAdd.PerformClick()
+                 MyMasterService.txtMaster.Text = "Oil Change"
+                 MyMasterService.txtDistance.Text = "4828.032"
+                 MyMasterService.MenuSave.PerformClick()
+                 Assert.Equal(3000.0, CDbl(Rows("SELECT RepeatDist FROM AutoFileSTyp").Single()(0)), 6)
+
+                 MyMasterService.txtDistance.Text = ""
+                 SelectRow(MyMasterList.c1GridMaster, 0, "Oil Change")
+                 MyMasterList.MenuEdit.PerformClick()
+                 Assert.Equal(4828.032, CDbl(MyMasterService.txtDistance.Text), 6)
+                 MyMasterService.MenuSave.PerformClick()
+                 Assert.Equal(3000.0, CDbl(Rows("SELECT RepeatDist FROM AutoFileSTyp").Single()(0)), 6)
+             End Sub)
+    End Sub
+
+    <Fact>
     Public Sub EconomyForEachEconomyAndVolumeUnit()
         OnUi(Sub()
                  StartProgram()
