@@ -33,4 +33,7 @@ Public Class MasterVehicle
         End Try
     End Sub
 
+    Private Sub txtMaster_GotFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtMaster.GotFocus
+        Me.AutoScrollPosition = New System.Drawing.Point(0, 0) 'reset view to top
+    End Sub
 End Class
