@@ -29,10 +29,16 @@ Public Class MasterTests
                  Assert.Contains("Charlie", Items(Main.cboVehicles))
                  Assert.Equal(vehID, Main.lstKeys.Items(Main.cboVehicles.FindStringExact("Charlie")).ToString)
 
+                 Dim fields As Control() = {MyMasterVehicle.txtMaster, MyMasterVehicle.txtYear, MyMasterVehicle.txtMake, MyMasterVehicle.txtModel,
+                     MyMasterVehicle.txtOdometer, MyMasterVehicle.txtVIN, MyMasterVehicle.txtPlate, MyMasterVehicle.cboFuel, MyMasterVehicle.cboOil,
+                     MyMasterVehicle.txtTires, MyMasterVehicle.txtNotes, MyMasterVehicle.txtInsurance}
+                 For Each field In fields
+                     field.Text = ""
+                 Next
                  SelectRow(MyMasterList.c1GridMaster, 0, "Charlie")
                  MyMasterList.MenuEdit.PerformClick()
-                 Assert.Equal("Focus", MyMasterVehicle.txtModel.Text)
-                 Assert.Equal("30000", MyMasterVehicle.txtOdometer.Text)
+                 Assert.Equal({"Charlie", "2009", "Ford", "Focus", "30000", "VIN1", "ABC 123", "Regular", "5W-30", "Michelin", "Blue", "Acme"},
+                              fields.Select(Function(f) f.Text))
                  MyMasterVehicle.txtMaster.Text = "Charlie 2"
                  MyMasterVehicle.txtModel.Text = "Fiesta"
                  MyMasterVehicle.MenuSave.PerformClick()

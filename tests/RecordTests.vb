@@ -47,6 +47,7 @@ Public Class RecordTests
                  Assert.Contains("Cost: $35.00", MyViewer.txtViewer.Text)
                  Assert.Contains("Economy: 30.0 miles/US gal", MyViewer.txtViewer.Text)
 
+                 MyEditFuel.txtOdometer.Text = ""
                  MyViewer.MenuEdit.PerformClick()
                  Assert.Equal("045300", MyEditFuel.txtOdometer.Text)
                  MyEditFuel.txtOdometer.Text = "045320"
@@ -100,6 +101,7 @@ Public Class RecordTests
                  MyList.mnuView.PerformClick()
                  Assert.Contains("Duration: 02:15", MyViewer.txtViewer.Text)
                  Assert.Contains("Distance: 120.0 miles", MyViewer.txtViewer.Text)
+                 MyEditTrip.txtEndOdo.Text = ""
                  MyViewer.MenuEdit.PerformClick()
                  Assert.Equal("045120", MyEditTrip.txtEndOdo.Text)
                  TypeInto(MyEditTrip.txtEndOdo, "045150")
@@ -137,6 +139,7 @@ Public Class RecordTests
                  MyList.mnuView.PerformClick()
                  Assert.Contains("Title: Tires", MyViewer.txtViewer.Text)
                  Assert.Contains("Notes: Rotate every 6000", MyViewer.txtViewer.Text)
+                 MyEditMemo.txtMemo.Text = ""
                  MyViewer.MenuEdit.PerformClick()
                  Assert.Equal("Rotate every 6000", MyEditMemo.txtMemo.Text)
                  MyEditMemo.txtTitle.Text = "Tyres"

@@ -44,6 +44,9 @@ Public Class ServiceTests
                  Assert.Contains("Parts: $60.00", MyViewer.txtViewer.Text)
                  Assert.Contains("Labor: $30.00", MyViewer.txtViewer.Text)
                  Assert.Contains("Tax: $10.00", MyViewer.txtViewer.Text)
+                 MyEditService.cboService.Text = ""
+                 MyEditService.txtOdometer.Text = ""
+                 MyEditService.txtParts.Text = ""
                  MyViewer.MenuEdit.PerformClick()
                  Assert.Equal({"Oil Change", "045200", "60.00"}, {MyEditService.cboService.Text, MyEditService.txtOdometer.Text, MyEditService.txtParts.Text})
                  MyEditService.txtNotes.Text = "Filter too"
@@ -112,6 +115,7 @@ Public Class ServiceTests
                  MyList.mnuView.PerformClick()
                  Assert.Contains("Service: Oil Change", MyViewer.txtViewer.Text)
                  Assert.Contains("Due (Odometer): 050000 miles", MyViewer.txtViewer.Text)
+                 MyEditReminder.dtDate.Value = New Date(2026, 1, 1)
                  MyViewer.MenuEdit.PerformClick()
                  Assert.Equal(New Date(2027, 2, 1), MyEditReminder.dtDate.Value.Date)
                  MyEditReminder.txtOdometer.Text = "051000"

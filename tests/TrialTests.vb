@@ -55,7 +55,19 @@ Public Class TrialTests
                  MyList.mnuAdd.PerformClick()
                  Assert.True(MyRegister.Visible)
                  Assert.False(MyRegister.MenuSkip.Enabled)
-                 MyRegister.Hide()
+
+                 ' A refused code ends the program; the test refuses the close to keep running.
+                 Dim reason As CloseReason = CloseReason.None
+                 Dim keep As FormClosingEventHandler = Sub(s, e)
+                                                          reason = e.CloseReason
+                                                          e.Cancel = True
+                                                      End Sub
+                 AddHandler Main.FormClosing, keep
+                 MyRegister.txtCode.Text = "1"
+                 Dim shown = MessagesFrom(Sub() MyRegister.MenuRegister.PerformClick())
+                 RemoveHandler Main.FormClosing, keep
+                 Assert.Contains(shown, Function(m) m.StartsWith("The Owner Name and Registration Code did not match."))
+                 Assert.Equal(CloseReason.ApplicationExitCall, reason)
              End Sub)
     End Sub
 
@@ -96,7 +108,7 @@ Public Class TrialTests
                  Assert.True(IO.File.Exists(log))
                  Dim text = IO.File.ReadAllText(log)
                  Assert.Contains("** UNREGISTERED COPY **", text)
-                 Assert.Contains(shown.First(Function(m) m.StartsWith("Exception Type")).Split({vbCrLf}, StringSplitOptions.None)(3), text)
+                 Assert.Contains(shown.First(Function(m) m.StartsWith("Exception Type")), text)
              End Sub)
     End Sub
 End Class

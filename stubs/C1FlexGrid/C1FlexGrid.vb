@@ -8,72 +8,39 @@ Imports System.Drawing
 Imports System.Windows.Forms
 
 Public Enum TextAlignEnum
-    LeftTop
     LeftCenter
-    LeftBottom
-    CenterTop
     CenterCenter
-    CenterBottom
-    RightTop
     RightCenter
-    RightBottom
-    GeneralTop
     GeneralCenter
-    GeneralBottom
 End Enum
 
-<Flags()> Public Enum ClearFlags
-    Content = 1
-    Style = 2
-    UserData = 4
-    All = 7
+Public Enum ClearFlags
+    All
 End Enum
 
 Public Enum AllowDraggingEnum
     None
-    Columns
-    Rows
-    Both
 End Enum
 
 Public Enum AllowSortingEnum
     None
-    SingleColumn
-    MultiColumn
 End Enum
 
 Public Enum FocusRectEnum
     None
-    Light
-    Heavy
-    Solid
-    Raised
-    Inset
 End Enum
 
 Public Enum KeyActionEnum
     None
-    MoveDown
-    MoveAcross
-    MoveAcrossOut
 End Enum
 
 Public Enum SelectionModeEnum
-    [Default]
-    Cell
-    CellRange
     Row
-    Column
-    ListBox
 End Enum
 
 Namespace Util.BaseControls
     Public Enum BorderStyleEnum
         None
-        FixedSingle
-        Fixed3D
-        Light3D
-        XpThemes
     End Enum
 End Namespace
 

@@ -6,7 +6,6 @@ Imports System.IO
 Imports Mono.Data.Sqlite
 
 <Flags()> Public Enum ResultSetOptions
-    None = 0
     Updatable = 1
     Scrollable = 2
     Sensitive = 4
