@@ -91,6 +91,22 @@ Module Harness
         Return seen
     End Function
 
+    ''' <summary>Runs body and returns the reason of the close it asked of the main window, refused so the tests keep running.</summary>
+    Function CloseReasonFrom(ByVal body As Action) As CloseReason
+        Dim reason As CloseReason = CloseReason.None
+        Dim keep As FormClosingEventHandler = Sub(s, e)
+                                                 reason = e.CloseReason
+                                                 e.Cancel = True
+                                             End Sub
+        AddHandler Main.FormClosing, keep
+        Try
+            body()
+        Finally
+            RemoveHandler Main.FormClosing, keep
+        End Try
+        Return reason
+    End Function
+
     ''' <summary>A new database from the shipped schema with two vehicles, Alpha (CarA) and Bravo (CarB).</summary>
     Sub NewDatabase()
         If File.Exists(DatabasePath) Then File.Delete(DatabasePath)

@@ -56,18 +56,11 @@ Public Class TrialTests
                  Assert.True(MyRegister.Visible)
                  Assert.False(MyRegister.MenuSkip.Enabled)
 
-                 ' A refused code ends the program; the test refuses the close to keep running.
-                 Dim reason As CloseReason = CloseReason.None
-                 Dim keep As FormClosingEventHandler = Sub(s, e)
-                                                          reason = e.CloseReason
-                                                          e.Cancel = True
-                                                      End Sub
-                 AddHandler Main.FormClosing, keep
+                 ' A refused code ends the program.
                  MyRegister.txtCode.Text = "1"
-                 Dim shown = MessagesFrom(Sub() MyRegister.MenuRegister.PerformClick())
-                 RemoveHandler Main.FormClosing, keep
+                 Dim shown As List(Of String) = Nothing
+                 Assert.Equal(CloseReason.ApplicationExitCall, CloseReasonFrom(Sub() shown = MessagesFrom(Sub() MyRegister.MenuRegister.PerformClick())))
                  Assert.Contains(shown, Function(m) m.StartsWith("The Owner Name and Registration Code did not match."))
-                 Assert.Equal(CloseReason.ApplicationExitCall, reason)
              End Sub)
     End Sub
 
@@ -83,16 +76,7 @@ Public Class TrialTests
                  MyAbout.MenuBack.PerformClick()
                  Assert.False(MyAbout.Visible)
 
-                 ' The test keeps the process alive by refusing the close that Exit asks for.
-                 Dim reason As CloseReason = CloseReason.None
-                 Dim keep As FormClosingEventHandler = Sub(s, e)
-                                                          reason = e.CloseReason
-                                                          e.Cancel = True
-                                                      End Sub
-                 AddHandler Main.FormClosing, keep
-                 Main.mnuExit.PerformClick()
-                 RemoveHandler Main.FormClosing, keep
-                 Assert.Equal(CloseReason.ApplicationExitCall, reason)
+                 Assert.Equal(CloseReason.ApplicationExitCall, CloseReasonFrom(Sub() Main.mnuExit.PerformClick()))
              End Sub)
     End Sub
 
