@@ -16,7 +16,8 @@ Public Class MasterEdit
                 Exit Sub
             End If
             strTable = get_table(MyMasterList.Tag.ToString)
-            If modeFlag = "Add" Then
+            ' A new item, or a renamed one whose key changes, must not take a key already in use.
+            If modeFlag = "Add" Or txtKey.Text <> CreateKey(txtMaster.Text) Then
                 Dim sel As New SqlCeCommand()
                 sel.Connection = conn
                 ' Rows with REC_STATUS 2 are not counted as duplicates. Only the key is a
@@ -25,6 +26,7 @@ Public Class MasterEdit
                 sel.Parameters.AddWithValue("@Key", CreateKey(txtMaster.Text))
                 Dim cer As SqlCeDataReader = sel.ExecuteResultSet(ResultSetOptions.Scrollable Or ResultSetOptions.Insensitive)
                 If cer.HasRows = True Then
+                    cer.Close()
                     MsgBox("This item is a duplicate. Please enter a unique item name.")
                     txtMaster.Focus()
                     Exit Sub
@@ -68,12 +70,10 @@ Public Class MasterEdit
             End Select
         Catch ex As Exception
             ShowError(ex)
-        Finally
-            ' Finally also runs after the Exit Sub for a blank or duplicate name, so the list view
-            ' always returns and this form is always hidden.
-            show_master_list(MyMasterList.Tag.ToString)
-            Me.Hide()
         End Try
+        ' A blank or duplicate name leaves by Exit Sub above, so the form stays open to correct it.
+        show_master_list(MyMasterList.Tag.ToString)
+        Me.Hide()
     End Sub
 
     Private Sub txtMaster_GotFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtMaster.GotFocus

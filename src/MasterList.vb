@@ -103,6 +103,7 @@ Public Class MasterList
 
                     MyMasterEdit.Show()
                 End If
+                rst.Close()
             End If
         Catch ex As Exception
             ShowError(ex)

@@ -36,15 +36,16 @@ Public Class MasterService
 
             'validate for duplicate service name
             ttyp = "AutoFileSTyp"
-            If modeFlag = "Add" Then
+            If modeFlag = "Add" Or Not txtKey.Text = CreateKey(txtMaster.Text) Then
                 Dim cmd1 As New SqlCeCommand
                 cmd1.Connection = conn
-                ' Rows with REC_STATUS 2 are not counted as duplicates. The check runs only in Add
-                ' mode.
+                ' Rows with REC_STATUS 2 are not counted as duplicates. The check runs for a new
+                ' service and for a rename that changes the key.
                 cmd1.CommandText = "SELECT [Service] FROM " & ttyp & " WHERE REC_STATUS <> 2 AND [Service]=@service"
                 cmd1.Parameters.Add(New SqlCeParameter("@service", txtMaster.Text))
                 Dim rs1 As SqlCeDataReader = cmd1.ExecuteResultSet(ResultSetOptions.Scrollable Or ResultSetOptions.Insensitive)
                 If rs1.HasRows Then
+                    rs1.Close()
                     MsgBox("This service is a duplicate. Please enter a unique service name.")
                     txtMaster.Focus()
                     Exit Sub
@@ -91,10 +92,10 @@ Public Class MasterService
             load_services()
         Catch exp As Exception
             ShowError(exp)
-        Finally
-            show_master_list(MyMasterList.Tag.ToString)
-            Me.Hide()
         End Try
+        ' A blank or duplicate name leaves by Exit Sub above, so the form stays open to correct it.
+        show_master_list(MyMasterList.Tag.ToString)
+        Me.Hide()
 
     End Sub
 

@@ -27,10 +27,10 @@ Public Class MasterVehicle
             load_vehicles()
         Catch ex As Exception
             ShowError(ex)
-        Finally
-            show_master_list(MyMasterList.Tag.ToString)
-            Me.Hide()
         End Try
+        ' A blank name leaves by Exit Sub above, so the form stays open to correct it.
+        show_master_list(MyMasterList.Tag.ToString)
+        Me.Hide()
     End Sub
 
     Private Sub txtMaster_GotFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtMaster.GotFocus

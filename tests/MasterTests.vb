@@ -54,6 +54,7 @@ Public Class MasterTests
                  MyMasterList.MenuAdd.PerformClick()
                  Dim shown = MessagesFrom(Sub() MyMasterVehicle.MenuSave.PerformClick())
                  Assert.Contains("The vehicle name cannot be blank.", shown)
+                 Assert.True(MyMasterVehicle.Visible, "the refused vehicle form was closed")
                  Assert.Equal(2, Rows("SELECT * FROM AutoFileVeh").Count)
              End Sub)
     End Sub
@@ -75,8 +76,11 @@ Public Class MasterListTests
                  MyMasterList.MenuAdd.PerformClick()
                  MyMasterEdit.txtMaster.Text = "5w-30"
                  Assert.Contains("This item is a duplicate. Please enter a unique item name.", MessagesFrom(Sub() MyMasterEdit.MenuSave.PerformClick()))
+                 Assert.True(MyMasterEdit.Visible And MyMasterEdit.txtMaster.Text = "5w-30", "the refused entry was closed")
                  MyMasterList.MenuAdd.PerformClick()
                  Assert.Contains("The first field cannot be blank.", MessagesFrom(Sub() MyMasterEdit.MenuSave.PerformClick()))
+                 Assert.True(MyMasterEdit.Visible, "the refused entry was closed")
+                 MyMasterEdit.MenuCancel.PerformClick()
                  Assert.Single(Rows("SELECT * FROM AutoFileOil"))
 
                  SelectRow(MyMasterList.c1GridMaster, 0, "5W-30")
@@ -88,8 +92,21 @@ Public Class MasterListTests
                  Assert.Equal({"10w-40", "10W-40"}, Rows("SELECT [Key], MasterItem FROM AutoFileOil").Single)
                  Assert.Equal({"10W-40"}, Items(MyMasterVehicle.cboOil))
 
+                 ' A rename onto a name already listed is refused as a duplicate too.
+                 MyMasterList.MenuAdd.PerformClick()
+                 MyMasterEdit.txtMaster.Text = "5W-30"
+                 MyMasterEdit.MenuSave.PerformClick()
                  SelectRow(MyMasterList.c1GridMaster, 0, "10W-40")
-                 MyMasterList.MenuDelete.PerformClick()
+                 MyMasterList.MenuEdit.PerformClick()
+                 MyMasterEdit.txtMaster.Text = "5w-30"
+                 Assert.Contains("This item is a duplicate. Please enter a unique item name.", MessagesFrom(Sub() MyMasterEdit.MenuSave.PerformClick()))
+                 Assert.Equal({"10W-40", "5W-30"}, Rows("SELECT MasterItem FROM AutoFileOil ORDER BY [Key]").Select(Function(r) r(0)))
+                 MyMasterEdit.MenuCancel.PerformClick()
+
+                 For Each item In {"10W-40", "5W-30"}
+                     SelectRow(MyMasterList.c1GridMaster, 0, item)
+                     MyMasterList.MenuDelete.PerformClick()
+                 Next
                  Assert.Empty(Rows("SELECT * FROM AutoFileOil"))
                  Assert.Empty(GridText(MyMasterList.c1GridMaster, 0))
 
@@ -170,6 +187,8 @@ Public Class MasterListTests
                  MyMasterList.MenuAdd.PerformClick()
                  MyMasterService.txtMaster.Text = "Oil Change"
                  Assert.Contains("This service is a duplicate. Please enter a unique service name.", MessagesFrom(Sub() MyMasterService.MenuSave.PerformClick()))
+                 Assert.True(MyMasterService.Visible, "the refused service was closed")
+                 MyMasterService.mnuCancel.PerformClick()
                  Assert.Single(Rows("SELECT * FROM AutoFileSTyp"))
 
                  SelectRow(MyMasterList.c1GridMaster, 0, "Oil Change")
@@ -183,8 +202,21 @@ Public Class MasterListTests
                  MyMasterService.MenuSave.PerformClick()
                  Assert.Equal({"0", "weeks"}, Rows("SELECT RepeatTimeOn, RepeatUnits FROM AutoFileSTyp").Single)
 
-                 SelectRow(MyMasterList.c1GridMaster, 0, "Oil Change")
-                 MyMasterList.MenuDelete.PerformClick()
+                 ' A rename onto a service already listed is refused as a duplicate too.
+                 MyMasterList.MenuAdd.PerformClick()
+                 MyMasterService.txtMaster.Text = "Wash"
+                 MyMasterService.MenuSave.PerformClick()
+                 SelectRow(MyMasterList.c1GridMaster, 0, "Wash")
+                 MyMasterList.MenuEdit.PerformClick()
+                 MyMasterService.txtMaster.Text = "Oil Change"
+                 Assert.Contains("This service is a duplicate. Please enter a unique service name.", MessagesFrom(Sub() MyMasterService.MenuSave.PerformClick()))
+                 Assert.Equal({"Oil Change", "Wash"}, Rows("SELECT Service FROM AutoFileSTyp ORDER BY [Key]").Select(Function(r) r(0)))
+                 MyMasterService.mnuCancel.PerformClick()
+
+                 For Each item In {"Oil Change", "Wash"}
+                     SelectRow(MyMasterList.c1GridMaster, 0, item)
+                     MyMasterList.MenuDelete.PerformClick()
+                 Next
                  Assert.Empty(Rows("SELECT * FROM AutoFileSTyp"))
              End Sub)
     End Sub
