@@ -141,11 +141,12 @@ Public Class EditFuel
         End If
         MyViewer.Hide()
         System.Windows.Forms.Cursor.Current = System.Windows.Forms.Cursors.Default
-        ' An edit updates the current grid row in place, with column 3 showing the converted
-        ' quantity. An add reloads the whole list.
+        ' An edit updates the current grid row in place, with column 3 showing the stored
+        ' quantity (US gallons, point decimal) in the chosen volume unit, as the list does. An add
+        ' reloads the whole list.
         If modeFlag = "Edit" Then
             MyList.c1GridMain.Item(MyList.c1GridMain.Row, 2) = Me.txtEcon.Text
-            MyList.c1GridMain.Item(MyList.c1GridMain.Row, 3) = Format(CDbl(fields(6)), "0.0")
+            MyList.c1GridMain.Item(MyList.c1GridMain.Row, 3) = Format(format_volume(Val(fields(6))), "0.0")
         Else
             load_fuel_list()
         End If

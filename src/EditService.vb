@@ -208,7 +208,8 @@ Public Class EditService
                 ' was one. Otherwise it counts from this service's odometer. For example, 30000
                 ' plus an interval of 5000 gives 35000.
                 If komChar <> "scheduled" Or tmpDbl = 0 Then
-                    tmpDbl = kcKeys(4)
+                    ' The odometer has a point decimal by now, which Val reads in any locale.
+                    tmpDbl = Val(kcKeys(4))
                 End If
                 tmpDbl = tmpDbl + CSng(lastMiles)
             Else
@@ -247,10 +248,10 @@ Public Class EditService
             End If
 
             ' A reminder is saved only when it has a mileage or a date. The miles are padded to
-            ' six digits, so 35000 becomes "035000".
+            ' six digits in the key, so 35000 becomes "035000", and saved with a point decimal.
             If tmpDbl > 0 Or sTemp2 <> "" Then
                 sRemKey = sVehicle & "~" & Format(tmpDbl, "000000") & sTemp2 & CreateKey(sTemp)
-                save_service_rem("add", 8, sRemKey, sTemp, sTemp2, CStr(tmpDbl))
+                save_service_rem("add", 8, sRemKey, sTemp, sTemp2, Replace(CStr(tmpDbl), ",", "."))
             End If
         End If
 

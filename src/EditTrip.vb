@@ -191,8 +191,9 @@ Public Class EditTrip
         If modeFlag = "Edit" Then
 
             ' In Edit mode only the distance cell (column 2) of the current grid row is updated,
-            ' in miles with one decimal, e.g. 12.34 shows as "12.3".
-            MyList.c1GridMain(MyList.c1GridMain.Row, 2) = Format(CDbl(values(10)), "0.0")
+            ' in the chosen distance unit with one decimal, e.g. 12.34 shows as "12.3". The stored
+            ' miles have a point decimal by now, and a blank distance shows as 0.0.
+            MyList.c1GridMain(MyList.c1GridMain.Row, 2) = Format(format_distance(Val(values(10))), "0.0")
 
         Else
 

@@ -59,6 +59,55 @@ Public Class UnitsTests
     End Sub
 
     <Fact>
+    Public Sub DecimalCommaEditsAndRemindersKeepTheirValues()
+        OnUi(Sub()
+                 Dim culture = Threading.Thread.CurrentThread.CurrentCulture
+                 Threading.Thread.CurrentThread.CurrentCulture = New Globalization.CultureInfo("de-DE")
+                 Try
+                     NewDatabase()
+                     Pref("units_distance", "km")
+                     Pref("units_volume", "Liters")
+                     Sql("INSERT INTO AutoFileSTyp (REC_ID,REC_STATUS,[Key],Service,RepeatDistOn,RepeatDist,RepeatTimeOn,RepeatTime,RepeatUnits,FromLast) VALUES (0,8,@p0,@p1,'1',5000,'0','','months','actual')", "oil change", "Oil Change")
+                     Start()
+                     SelectVehicle("Alpha")
+
+                     ' A fill-up edited in place shows its quantity in liters.
+                     Main.btnFuel.PerformClick()
+                     MyList.mnuAdd.PerformClick()
+                     MyEditFuel.txtOdometer.Text = "72420"
+                     MyEditFuel.txtQty.Text = "40"
+                     MyEditFuel.mnuSave.PerformClick()
+                     MyList.mnuView.PerformClick()
+                     MyViewer.MenuEdit.PerformClick()
+                     MyEditFuel.txtNotes.Text = "Full"
+                     MyEditFuel.mnuSave.PerformClick()
+                     Assert.Equal({"40,0"}, GridText(MyList.c1GridMain, 3))
+
+                     ' So does a trip's distance in km.
+                     Main.btnTrips.PerformClick()
+                     MyList.mnuAdd.PerformClick()
+                     MyEditTrip.txtStartOdo.Text = "72420"
+                     MyEditTrip.mnuSave.PerformClick()
+                     MyList.mnuView.PerformClick()
+                     MyViewer.MenuEdit.PerformClick()
+                     MyEditTrip.txtDistance.Text = "80,5"
+                     MyEditTrip.mnuSave.PerformClick()
+                     Assert.Equal({"80,5"}, GridText(MyList.c1GridMain, 2))
+
+                     ' A service at 45000 km (27961.7 miles) is next due 5000 miles on.
+                     Main.btnService.PerformClick()
+                     MyList.mnuAdd.PerformClick()
+                     MyEditService.cboService.Text = "Oil Change"
+                     MyEditService.txtOdometer.Text = "45000"
+                     MyEditService.mnuSave.PerformClick()
+                     Assert.InRange(CDbl(Rows("SELECT Odometer FROM AutoFileSRem").Single()(0)), 32961.6, 32961.8)
+                 Finally
+                     Threading.Thread.CurrentThread.CurrentCulture = culture
+                 End Try
+             End Sub)
+    End Sub
+
+    <Fact>
     Public Sub EconomyForEachEconomyAndVolumeUnit()
         OnUi(Sub()
                  StartProgram()
