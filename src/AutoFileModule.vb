@@ -703,8 +703,9 @@ Module AutoFileModule
 
         ' Both values are compared and written as text. The vehicle is found by name, so every
         ' live vehicle with that name is updated.
-        If Not testRdr1.HasRows Then
-            If CDbl(tempOdo) > CDbl(testRdr1.Item(7)) Then
+        If testRdr1.HasRows Then
+            testRdr1.Read()
+            If CDbl(tempOdo) > CDbl(testRdr1.Item(0)) Then
                 Dim updSQL As String = "UPDATE AutoFileVeh SET [Odometer]='" & tempOdo & "' WHERE REC_STATUS <> 2 AND [Name]='" & tempName & "'"
                 Dim updCom As New SqlCeCommand(updSQL, conn)
                 Dim updRows As Integer = updCom.ExecuteNonQuery
@@ -747,6 +748,8 @@ Module AutoFileModule
                 ' or update.
                 tempRdr.Close()
                 Dim tempRows As Integer = tempCom.ExecuteNonQuery
+            Else
+                tempRdr.Close()
             End If
         Catch ex As Exception
             ShowError(ex)

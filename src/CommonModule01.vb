@@ -136,6 +136,7 @@ Module CommonModule01
                     ' An empty data_path records that no database was found.
                     Registry.SetValue("HKEY_CURRENT_USER\Software\QuareNo\AutoFile", "data_path", "")
                     Application.Exit()
+                    Exit Sub
                 End If
             Else
                 dbpath = "\Programme\AutoFile\AutoFilePlus.sdf"
@@ -148,12 +149,14 @@ Module CommonModule01
                         MsgBox("Device database not found at: " & dbpath, MsgBoxStyle.OkOnly, "Database Missing")
                         Registry.SetValue("HKEY_CURRENT_USER\Software\QuareNo\AutoFile", "data_path", "")
                         Application.Exit()
+                        Exit Sub
                     End If
                 Else
                     dbpath = Path.GetDirectoryName([Assembly].GetExecutingAssembly().Location) & "\AutoFilePlus.sdf"
                     MsgBox("Device database not found at: " & dbpath, MsgBoxStyle.OkOnly, "Database Missing")
                     Registry.SetValue("HKEY_CURRENT_USER\Software\QuareNo\AutoFile", "data_path", "")
                     Application.Exit()
+                    Exit Sub
                 End If
             End If
         End If
@@ -491,7 +494,7 @@ Module CommonModule01
                     ' and is otherwise set to 4.
                     sqlQuery = "INSERT INTO " & table & " (REC_ID,REC_STATUS,[Key],[PrefStr]) VALUES (0," & st & ",@key,'" & newval & "')"
                 Else
-                    sqlQuery = "UPDATE " & table & " SET REC_STATUS='" & st & "', [PrefStr]='" & newval & "' WHERE [Key]=@key"
+                    sqlQuery = "UPDATE " & table & " SET REC_STATUS='" & st & "', [PrefStr]='" & newval & "' WHERE [REC_STATUS]<>2 AND [Key]=@key"
                 End If
                 Dim cmd As SqlCeCommand = New SqlCeCommand(sqlQuery, conn)
                 cmd.Parameters.Add(New SqlCeParameter("@key", If(key, "")))

@@ -57,7 +57,7 @@ Public Class List
                     ' months 13 to 99 from reaching the Date constructor. A bad day value still
                     ' throws into the Catch.
                     S = sdrRec(3).ToString
-                    If S.Length = 8 And Val(S.Substring(4, 2)) < 13 Then
+                    If S.Length = 8 AndAlso Val(S.Substring(4, 2)) < 13 Then
                         D = New Date(CInt(S.Substring(0, 4)), CInt(S.Substring(4, 2)), CInt(S.Substring(6, 2)))
                         ' "d" formats as the device's short date pattern, so the order of day and
                         ' month follows the regional settings.
@@ -144,14 +144,14 @@ Public Class List
                     End If
                 ElseIf gridTitle = "Trip Record" Then
                     S = sdrRec(3).ToString
-                    If S.Length = 8 And Val(S.Substring(4, 2)) < 13 Then
+                    If S.Length = 8 AndAlso Val(S.Substring(4, 2)) < 13 Then
                         D = New Date(CInt(S.Substring(0, 4)), CInt(S.Substring(4, 2)), CInt(S.Substring(6, 2)))
                         MyViewer.txtViewer.Text += "Start Date: " & Format(D, "d") & vbCrLf
                     End If
                     ' Start and end times are shown as stored strings, not parsed.
                     MyViewer.txtViewer.Text += "Start Time: " & sdrRec(4).ToString & vbCrLf
                     S = sdrRec(5).ToString
-                    If S.Length = 8 And Val(S.Substring(4, 2)) < 13 Then
+                    If S.Length = 8 AndAlso Val(S.Substring(4, 2)) < 13 Then
                         DW = New Date(CInt(S.Substring(0, 4)), CInt(S.Substring(4, 2)), CInt(S.Substring(6, 2)))
                         MyViewer.txtViewer.Text += "End Date: " & Format(DW, "d") & vbCrLf
                     End If
@@ -196,7 +196,7 @@ Public Class List
                     S = sdrRec(4).ToString
                     ' In the service tables the date is in column 4, because the service name
                     ' takes column 3.
-                    If S.Length = 8 And Val(S.Substring(4, 2)) < 13 Then
+                    If S.Length = 8 AndAlso Val(S.Substring(4, 2)) < 13 Then
                         D = New Date(CInt(S.Substring(0, 4)), CInt(S.Substring(4, 2)), CInt(S.Substring(6, 2)))
                         MyViewer.txtViewer.Text += "Date: " & Format(D, "d") & vbCrLf
                     End If
@@ -292,6 +292,7 @@ Public Class List
             check_registration()
         Catch ex As Exception
             Cursor.Current = Cursors.Default
+            If sdrRec IsNot Nothing Then sdrRec.Close()
             ShowError(ex)
         End Try
     End Sub
@@ -449,9 +450,8 @@ Public Class List
                 sdrSET = sqlSET.ExecuteResultSet(ResultSetOptions.Scrollable Or ResultSetOptions.Updatable)
                 If sdrSET.HasRows Then
                     sdrSET.Read()
-                    ' The value is cast with no null check, so a null Odometer throws into the
-                    ' Catch.
-                    last_odometer = CType(sdrSET(0), Single)
+                    ' A null Odometer counts as 0, so no prefix is filled in.
+                    If sdrSET(0) Is DBNull.Value Then last_odometer = 0 Else last_odometer = CType(sdrSET(0), Single)
                     If last_odometer > 999 Then
                         MyEditService.txtOdometer.Text = Format(last_odometer, "000000").Substring(0, 3)
                     End If
@@ -474,7 +474,7 @@ Public Class List
                 sdrSET = sqlSET.ExecuteResultSet(ResultSetOptions.Scrollable Or ResultSetOptions.Updatable)
                 If sdrSET.HasRows Then
                     sdrSET.Read()
-                    last_odometer = CType(sdrSET(0), Single)
+                    If sdrSET(0) Is DBNull.Value Then last_odometer = 0 Else last_odometer = CType(sdrSET(0), Single)
                     If last_odometer > 999 Then
                         MyEditReminder.txtOdometer.Text = Format(last_odometer, "000000").Substring(0, 3)
                     End If
@@ -486,7 +486,7 @@ Public Class List
                 End If
                 MyEditReminder.Show()
             Else
-                MyEditMemo.lblTitle.Text = MainForm.cboVehicles.Text & " Service Reminder:"
+                MyEditMemo.lblTitle.Text = MainForm.cboVehicles.Text & " Memo Record:"
                 MyEditMemo.txtSTATUS.Text = "8"
                 MyEditMemo.txtKey.Text = ""
                 MyEditMemo.txtTitle.Text = ""

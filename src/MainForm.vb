@@ -38,6 +38,8 @@ Public Class MainForm
 
     Private Sub MainForm_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.Load
         load_main_form()
+        ' A start that found no database has asked the program to exit, which disposed the form.
+        If Me.IsDisposed Then Exit Sub
 
         ' Closed only after load_main_form returns, so the splash covers the whole load. An
         ' exception there leaves it open.

@@ -13,6 +13,8 @@ Module MainModule
             '********************
             'ROUTINE TO SET PROGRAM PARAMETERS
             app_init()
+            ' An empty data_path means app_init found no database and asked the program to exit.
+            If Registry.GetValue("HKEY_CURRENT_USER\Software\QuareNo\AutoFile", "data_path", "") = "" Then Exit Sub
 
             'READ IN THE REGISTRATION CODE AND VERIFY
             read_reg_db()
@@ -163,7 +165,7 @@ Module MainModule
                 read_date = rs(0).ToString
                 ' Dates are stored as an eight-character year, month, day string. Rows that fail
                 ' this length and month test leave the Date cell blank.
-                If read_date.Length = 8 And Val(read_date.Substring(4, 2)) < 13 Then
+                If read_date.Length = 8 AndAlso Val(read_date.Substring(4, 2)) < 13 Then
                     site_date = New Date(CInt(read_date.Substring(0, 4)), CInt(read_date.Substring(4, 2)), CInt(read_date.Substring(6, 2)))
                     ' The "d" pattern uses the device's short date format, not the date_format
                     ' preference.
@@ -254,7 +256,7 @@ Module MainModule
             While rs.Read()
                 MyList.c1GridMain.Rows.Add()
                 read_date = rs(0).ToString
-                If read_date.Length = 8 And Val(read_date.Substring(4, 2)) < 13 Then
+                If read_date.Length = 8 AndAlso Val(read_date.Substring(4, 2)) < 13 Then
                     site_date = New Date(CInt(read_date.Substring(0, 4)), CInt(read_date.Substring(4, 2)), CInt(read_date.Substring(6, 2)))
                     site_fmt_date = Format(site_date, "d")
                     MyList.c1GridMain.Item(i, 0) = site_fmt_date
@@ -337,7 +339,7 @@ Module MainModule
                 ' Service rows may have an empty Date or Odometer. Those cells are left blank
                 ' instead of being converted.
                 If site_date_str <> "" Then
-                    If site_date_str.Length = 8 And Val(site_date_str.Substring(4, 2)) < 13 Then
+                    If site_date_str.Length = 8 AndAlso Val(site_date_str.Substring(4, 2)) < 13 Then
                         site_date = New Date(CInt(site_date_str.Substring(0, 4)), CInt(site_date_str.Substring(4, 2)), CInt(site_date_str.Substring(6, 2)))
                         site_fmt_date = Format(site_date, "d")
                         MyList.c1GridMain.Item(i, 0) = site_fmt_date

@@ -58,7 +58,7 @@ Partial Public Class Viewer
 
             rdr = cmd.ExecuteResultSet(ResultSetOptions.Insensitive + ResultSetOptions.Scrollable)
             ' Only the first matching row is used. If none matches, the reads below fail and the
-            ' Catch shows the error.
+            ' Catch closes the result set and shows the error.
             rdr.Read()
 
             If MyList.Tag.ToString() = "AutoFileFuel" Then
@@ -315,6 +315,7 @@ Partial Public Class Viewer
 
         Catch ex As Exception
             Cursor.Current = Cursors.Default
+            If rdr IsNot Nothing Then rdr.Close()
             ShowError(ex)
         End Try
     End Sub

@@ -124,6 +124,16 @@ Public Class RecordTests
     End Sub
 
     <Fact>
+    Public Sub VehicleOdometerIsRaisedByAHigherReadingOnly()
+        OnUi(Sub()
+                 StartProgram()
+                 update_veh_odo("Alpha", "46000")
+                 update_veh_odo("Bravo", "11000")
+                 Assert.Equal({46000.0, 12000.0}, Rows("SELECT Odometer FROM AutoFileVeh ORDER BY Name").Select(Function(r) r(0)))
+             End Sub)
+    End Sub
+
+    <Fact>
     Public Sub MemoAddViewRenameDelete()
         OnUi(Sub()
                  StartProgram()

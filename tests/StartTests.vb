@@ -38,4 +38,15 @@ Public Class StartTests
                  Assert.InRange(days, 14, 15)
              End Sub)
     End Sub
+
+    <Fact>
+    Public Sub MissingDatabaseShowsItsMessageAndExits()
+        OnUi(Sub()
+                 NewDatabase()
+                 IO.File.Delete(DatabasePath)
+                 Dim shown As List(Of String) = Nothing
+                 Assert.Equal(CloseReason.ApplicationExitCall, CloseReasonFrom(Sub() shown = MessagesFrom(Sub() Start())))
+                 Assert.Equal({"Device database not found at: " & ProgramFolder & "\AutoFilePlus.sdf"}, shown)
+             End Sub)
+    End Sub
 End Class
