@@ -95,16 +95,16 @@ Public Class EditFuel
 
         If units_distance = "km" Then
             ' Distances are stored in miles: 160.9344 km / 1.609344 = 100 miles.
-            If fields(3) <> "" Then fields(3) = CStr(CDbl(fields(3)) / 1.609344)
-            If fields(4) <> "" Then fields(4) = CStr(CDbl(fields(4)) / 1.609344)
+            If fields(3) <> "" Then fields(3) = CStr(CDbl(fields(3)) / m2km)
+            If fields(4) <> "" Then fields(4) = CStr(CDbl(fields(4)) / m2km)
         End If
 
         If units_volume = "UK gal" Then
             ' UK gallons are stored as US gallons: 10 / 0.832674184629 is about 12.01.
-            If fields(6) <> "" Then fields(6) = CStr(CDbl(fields(6)) / 0.832674184629)
+            If fields(6) <> "" Then fields(6) = CStr(CDbl(fields(6)) / usg2ukg)
         ElseIf units_volume = "Liters" Then
             ' Liters are stored as US gallons: 37.85411784 / 3.785411784 = 10.
-            If fields(6) <> "" Then fields(6) = CStr(CDbl(fields(6)) / 3.785411784)
+            If fields(6) <> "" Then fields(6) = CStr(CDbl(fields(6)) / usg2l)
         End If
 
         sVehicle = MainForm.lstKeys.Items.Item(MainForm.cboVehicles.SelectedIndex).ToString

@@ -72,7 +72,7 @@ Public Class EditReminder
         If units_distance = "km" Then
             ' Kilometres are converted to miles, since odometer values are stored in miles;
             ' 160.9344 km becomes 100.
-            tmpStr(4) = CType(tmpStr(4), Double) / 1.609344
+            tmpStr(4) = CType(tmpStr(4), Double) / m2km
         End If
         ' The key joins vehicle key, "-", invOdo of the odometer, the eight-digit date and
         ' CreateKey of the service, so changing any of these gives a new key.

@@ -102,7 +102,7 @@ Public Class EditService
         If units_distance = "km" Then
             ' The odometer is always stored in miles. For example, 100 km / 1.609344 gives about
             ' 62.14.
-            kcKeys(4) = kcKeys(4) / 1.609344
+            kcKeys(4) = kcKeys(4) / m2km
         End If
 
         'now... construct the KEY

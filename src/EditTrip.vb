@@ -121,17 +121,17 @@ Public Class EditTrip
                 ' Odometer values are shown in km but stored in miles, so each is divided back,
                 ' e.g. 160.9344 km becomes 100. Option Strict Off lets the text be used as a
                 ' number and the result stored back as text.
-                values(8) = (values(8) / 1.609344)
+                values(8) = values(8) / m2km
 
             End If
             If values(9) <> "" Then
 
-                values(9) = (values(9) / 1.609344)
+                values(9) = values(9) / m2km
 
             End If
             If values(10) <> "" Then
 
-                values(10) = (values(10) / 1.609344)
+                values(10) = values(10) / m2km
             End If
         End If
 

@@ -67,8 +67,8 @@ Public Class List
                     ' 100 mi * 1.609344 = 160.9 km. "000000" pads and rounds the odometer, so
                     ' 12345.6 shows as 012346.
                     If units_distance = "km" Then
-                        MyViewer.txtViewer.Text += "Odometer: " & Format(CType(sdrRec(4), Double) * 1.609344, "000000") & " " & units_distance & vbCrLf
-                        MyViewer.txtViewer.Text += "Trip: " & Format(CType(sdrRec(5), Double) * 1.609344, "0.0") & " " & units_distance & vbCrLf
+                        MyViewer.txtViewer.Text += "Odometer: " & Format(CType(sdrRec(4), Double) * m2km, "000000") & " " & units_distance & vbCrLf
+                        MyViewer.txtViewer.Text += "Trip: " & Format(CType(sdrRec(5), Double) * m2km, "0.0") & " " & units_distance & vbCrLf
                     Else
                         MyViewer.txtViewer.Text += "Odometer: " & Format(CType(sdrRec(4), Double), "000000") & " " & units_distance & vbCrLf
                         MyViewer.txtViewer.Text += "Trip: " & Format(CType(sdrRec(5), Double), "0.0") & " " & units_distance & vbCrLf
@@ -77,9 +77,9 @@ Public Class List
                     ' UK gal (* 0.832674184629) or 37.85 Liters (* 3.785411784). Any other setting
                     ' shows the stored value unchanged.
                     If units_volume = "UK gal" Then
-                        MyViewer.txtViewer.Text += "Qty: " & Format(CType(sdrRec(7), Double) * 0.832674184629, "0.000")
+                        MyViewer.txtViewer.Text += "Qty: " & Format(CType(sdrRec(7), Double) * usg2ukg, "0.000")
                     ElseIf units_volume = "Liters" Then
-                        MyViewer.txtViewer.Text += "Qty: " & Format(CType(sdrRec(7), Double) * 3.785411784, "0.00")
+                        MyViewer.txtViewer.Text += "Qty: " & Format(CType(sdrRec(7), Double) * usg2l, "0.00")
                     Else
                         MyViewer.txtViewer.Text += "Qty: " & Format(CType(sdrRec(7), Double), "0.000")
                     End If
@@ -158,9 +158,9 @@ Public Class List
                     MyViewer.txtViewer.Text += "End Time: " & sdrRec(6).ToString & vbCrLf
                     MyViewer.txtViewer.Text += "Duration: " & sdrRec(7).ToString & vbCrLf
                     If units_distance = "km" Then
-                        MyViewer.txtViewer.Text += "Start Odometer: " & Format(CType(sdrRec(8), Double) * 1.609344, "000000") & " " & units_distance & vbCrLf
-                        MyViewer.txtViewer.Text += "End Odometer: " & Format(CType(sdrRec(9), Double) * 1.609344, "000000") & " " & units_distance & vbCrLf
-                        MyViewer.txtViewer.Text += "Distance: " & Format(CType(sdrRec(10), Double) * 1.609344, "0.0") & " " & units_distance & vbCrLf
+                        MyViewer.txtViewer.Text += "Start Odometer: " & Format(CType(sdrRec(8), Double) * m2km, "000000") & " " & units_distance & vbCrLf
+                        MyViewer.txtViewer.Text += "End Odometer: " & Format(CType(sdrRec(9), Double) * m2km, "000000") & " " & units_distance & vbCrLf
+                        MyViewer.txtViewer.Text += "Distance: " & Format(CType(sdrRec(10), Double) * m2km, "0.0") & " " & units_distance & vbCrLf
                     Else
                         MyViewer.txtViewer.Text += "Start Odometer: " & Format(CType(sdrRec(8), Double), "000000") & " " & units_distance & vbCrLf
                         MyViewer.txtViewer.Text += "End Odometer: " & Format(CType(sdrRec(9), Double), "000000") & " " & units_distance & vbCrLf
@@ -201,7 +201,7 @@ Public Class List
                         MyViewer.txtViewer.Text += "Date: " & Format(D, "d") & vbCrLf
                     End If
                     If units_distance = "km" Then
-                        MyViewer.txtViewer.Text += "Odometer: " & Format(CType(sdrRec(5), Double) * 1.609344, "000000") & " " & units_distance & vbCrLf
+                        MyViewer.txtViewer.Text += "Odometer: " & Format(CType(sdrRec(5), Double) * m2km, "000000") & " " & units_distance & vbCrLf
                     Else
                         MyViewer.txtViewer.Text += "Odometer: " & Format(CType(sdrRec(5), Double), "000000") & " " & units_distance & vbCrLf
                     End If
@@ -264,7 +264,7 @@ Public Class List
                         MyViewer.txtViewer.Text += "Due (Date): " & Format(D, "d") & vbCrLf
                     End If
                     If units_distance = "km" Then
-                        MyViewer.txtViewer.Text += "Due (Odometer): " & Format(CType(sdrRec(5), Double) * 1.609344, "000000") & " " & units_distance & vbCrLf
+                        MyViewer.txtViewer.Text += "Due (Odometer): " & Format(CType(sdrRec(5), Double) * m2km, "000000") & " " & units_distance & vbCrLf
                     Else
                         MyViewer.txtViewer.Text += "Due (Odometer): " & Format(CType(sdrRec(5), Double), "000000") & " " & units_distance & vbCrLf
                     End If

@@ -175,7 +175,7 @@ Module MainModule
                 If units_distance = "km" Then
                     ' Odometer values are stored in miles, and 1.609344 km is one mile. For
                     ' example, 100 stored becomes "161" with the "0" pattern.
-                    MyList.c1GridMain.Item(i, 1) = Format(CDbl(rs(1)) * 1.609344, "0")
+                    MyList.c1GridMain.Item(i, 1) = Format(CDbl(rs(1)) * m2km, "0")
                 Else
                     MyList.c1GridMain.Item(i, 1) = Format(CDbl(rs(1)), "0")
                 End If
@@ -190,9 +190,9 @@ Module MainModule
                 If units_volume = "UK gal" Then
                     ' Quantities are stored in US gallons. One US gallon is 0.832674184629 UK
                     ' gallons or 3.785411784 liters, so 10 stored shows as "8.3" or "37.9".
-                    MyList.c1GridMain.Item(i, 3) = Format(CDbl(rs(2)) * 0.832674184629, "0.0")
+                    MyList.c1GridMain.Item(i, 3) = Format(CDbl(rs(2)) * usg2ukg, "0.0")
                 ElseIf units_volume = "Liters" Then
-                    MyList.c1GridMain.Item(i, 3) = Format(CDbl(rs(2)) * 3.785411784, "0.0")
+                    MyList.c1GridMain.Item(i, 3) = Format(CDbl(rs(2)) * usg2l, "0.0")
                 Else
                     MyList.c1GridMain.Item(i, 3) = Format(CDbl(rs(2)), "0.0")
                 End If
@@ -262,9 +262,9 @@ Module MainModule
                     MyList.c1GridMain.Item(i, 0) = site_fmt_date
                 End If
                 If units_distance = "km" Then
-                    MyList.c1GridMain.Item(i, 1) = Format(CDbl(rs(1)) * 1.609344, "0")
+                    MyList.c1GridMain.Item(i, 1) = Format(CDbl(rs(1)) * m2km, "0")
                     ' Trip distance keeps one decimal, while the odometer is whole.
-                    MyList.c1GridMain.Item(i, 2) = Format(CDbl(rs(2)) * 1.609344, "0.0")
+                    MyList.c1GridMain.Item(i, 2) = Format(CDbl(rs(2)) * m2km, "0.0")
                 Else
                     MyList.c1GridMain.Item(i, 1) = Format(CDbl(rs(1)), "0")
                     MyList.c1GridMain.Item(i, 2) = Format(CDbl(rs(2)), "0.0")
@@ -347,7 +347,7 @@ Module MainModule
                 End If
                 If rs(1).ToString <> "" Then
                     If units_distance = "km" Then
-                        MyList.c1GridMain.Item(i, 1) = Format(CDbl(rs(1)) * 1.609344, "0")
+                        MyList.c1GridMain.Item(i, 1) = Format(CDbl(rs(1)) * m2km, "0")
                     Else
                         MyList.c1GridMain.Item(i, 1) = Format(CDbl(rs(1)), "0")
                     End If

@@ -78,7 +78,7 @@ Public Class MasterList
                     ' and 2 indeterminate.
                     If Not rst(4) Is DBNull.Value Then MyMasterService.chkRepeatDist.CheckState = CType(rst(4), CheckState)
                     ' The distance is stored in miles and saved back from the box in the unit in use.
-                    If Not rst(5) Is DBNull.Value Then MyMasterService.txtDistance.Text = If(units_distance = "km", CDbl(rst(5)) * 1.609344, rst(5)).ToString
+                    If Not rst(5) Is DBNull.Value Then MyMasterService.txtDistance.Text = If(units_distance = "km", CDbl(rst(5)) * m2km, rst(5)).ToString
                     If Not rst(6) Is DBNull.Value Then MyMasterService.chkRepeatTime.CheckState = CType(rst(6), CheckState)
                     If Not rst(7) Is DBNull.Value Then MyMasterService.txtTime.Text = rst(7).ToString
                     If Not rst(8) Is DBNull.Value Then MyMasterService.cboTime.Text = rst(8).ToString

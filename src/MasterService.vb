@@ -70,7 +70,7 @@ Public Class MasterService
             If units_distance = "km" Then
                 ' The distance is stored in miles, so kilometres are converted here, e.g. 100 km /
                 ' 1.609344 = about 62.14 miles.
-                distanceValue = Val(distanceValue) / 1.609344
+                distanceValue = Val(distanceValue) / m2km
             End If
 
             'save transaction

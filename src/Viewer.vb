@@ -103,8 +103,8 @@ Partial Public Class Viewer
                 If units_distance = "km" Then
                     ' Distances are stored in miles and shown in km when chosen. For example, 100
                     ' mi gives 160.9344, shown as "000161".
-                    MyEditFuel.txtOdometer.Text = Format(CDbl(rdr.GetValue(4)) * 1.609344, "000000")
-                    MyEditFuel.txtTrip.Text = Format(CDbl(rdr.GetValue(5)) * 1.609344, "0.0")
+                    MyEditFuel.txtOdometer.Text = Format(CDbl(rdr.GetValue(4)) * m2km, "000000")
+                    MyEditFuel.txtTrip.Text = Format(CDbl(rdr.GetValue(5)) * m2km, "0.0")
                 Else
                     MyEditFuel.txtOdometer.Text = Format(CDbl(rdr.GetValue(4)), "000000")
                     MyEditFuel.txtTrip.Text = Format(CDbl(rdr.GetValue(5)), "0.0")
@@ -114,9 +114,9 @@ Partial Public Class Viewer
                 If units_volume = "UK gal" Then
                     ' Volume is stored in US gallons. For example, 10 gives "8.327" in UK gallons
                     ' or "37.85" in liters. Any other setting shows the stored value.
-                    MyEditFuel.txtQty.Text = Format(CDbl(rdr.GetValue(7)) * 0.832674184629, "0.000")
+                    MyEditFuel.txtQty.Text = Format(CDbl(rdr.GetValue(7)) * usg2ukg, "0.000")
                 ElseIf units_volume = "Liters" Then
-                    MyEditFuel.txtQty.Text = Format(CDbl(rdr.GetValue(7)) * 3.785411784, "0.00")
+                    MyEditFuel.txtQty.Text = Format(CDbl(rdr.GetValue(7)) * usg2l, "0.00")
                 Else
                     MyEditFuel.txtQty.Text = Format(CDbl(rdr.GetValue(7)), "0.000")
                 End If
@@ -174,9 +174,9 @@ Partial Public Class Viewer
 
                 ' handle miles/km units
                 If units_distance = "km" Then
-                    MyEditTrip.txtStartOdo.Text = Format(CDbl(rdr.GetValue(8)) * 1.609344, "000000")
-                    MyEditTrip.txtEndOdo.Text = Format(CDbl(rdr.GetValue(9)) * 1.609344, "000000")
-                    MyEditTrip.txtDistance.Text = Format(CDbl(rdr.GetValue(10)) * 1.609344, "0.0")
+                    MyEditTrip.txtStartOdo.Text = Format(CDbl(rdr.GetValue(8)) * m2km, "000000")
+                    MyEditTrip.txtEndOdo.Text = Format(CDbl(rdr.GetValue(9)) * m2km, "000000")
+                    MyEditTrip.txtDistance.Text = Format(CDbl(rdr.GetValue(10)) * m2km, "0.0")
                 Else
                     MyEditTrip.txtStartOdo.Text = Format(CDbl(rdr.GetValue(8)), "000000")
                     MyEditTrip.txtEndOdo.Text = Format(CDbl(rdr.GetValue(9)), "000000")
@@ -218,7 +218,7 @@ Partial Public Class Viewer
 
                 ' handle miles/km units
                 If units_distance = "km" Then
-                    MyEditService.txtOdometer.Text = Format(CDbl(rdr.GetValue(5)) * 1.609344, "000000")
+                    MyEditService.txtOdometer.Text = Format(CDbl(rdr.GetValue(5)) * m2km, "000000")
                 Else
                     MyEditService.txtOdometer.Text = Format(CDbl(rdr.GetValue(5)), "000000")
                 End If
@@ -278,7 +278,7 @@ Partial Public Class Viewer
                 If Not rdr.GetValue(5) Is DBNull.Value Then
                     ' handle miles/km units
                     If units_distance = "km" Then
-                        MyEditReminder.txtOdometer.Text = Format(CDbl(rdr.GetValue(5)) * 1.609344, "000000")
+                        MyEditReminder.txtOdometer.Text = Format(CDbl(rdr.GetValue(5)) * m2km, "000000")
                     Else
                         MyEditReminder.txtOdometer.Text = Format(CDbl(rdr.GetValue(5)), "000000")
                     End If
