@@ -27,7 +27,7 @@ Public Class EditFuel
 
     Dim sLastChanged As String = ""
 
-    Private Sub ComboBox3_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs)
+    Private Sub combo_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs)
         Dim ctlFocus As System.Windows.Forms.ComboBox
         ctlFocus = CType(sender, System.Windows.Forms.ComboBox)
         If is_combo_dropped(ctlFocus) = False Then
@@ -183,7 +183,7 @@ Public Class EditFuel
         End If
     End Sub
 
-    Private Sub menuItem1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuCancel.Click
+    Private Sub mnuCancel_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuCancel.Click
         Me.Hide()
     End Sub
 

@@ -35,7 +35,7 @@ Cursor.Current = Cursors.WaitCursor
 
 #Region "Save"
 
-    Private Sub Save_Lesson(ByVal sender As Object, ByVal e As System.EventArgs) Handles mnuSave.Click
+    Private Sub mnuSave_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles mnuSave.Click
 
         Dim ctrlArray(4) As String
         Dim action As String
@@ -109,7 +109,7 @@ Cursor.Current = Cursors.WaitCursor
 
 #End Region
 
-    Private Sub Cancel_Edit(ByVal sender As Object, ByVal e As System.EventArgs) Handles mnuCancel.Click
+    Private Sub mnuCancel_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles mnuCancel.Click
 
         Me.Hide()
 

@@ -19,12 +19,11 @@ Public Class EditService
 		Instance = cp
 	End Function
 
-#Region "KeyCat Methods"
     ''' <summary>
     ''' Up and Down are handled only while the list is closed. Down is swallowed and Up moves focus
     ''' back to the odometer.
     ''' </summary>
-    Private Sub mnuNextKC(ByVal o As Object, ByVal e As System.Windows.Forms.KeyEventArgs)
+    Private Sub combo_KeyDown(ByVal o As Object, ByVal e As System.Windows.Forms.KeyEventArgs)
         Dim cboTemp As ComboBox
 
         cboTemp = CType(o, System.Windows.Forms.ComboBox)
@@ -38,7 +37,7 @@ Public Class EditService
         End If
     End Sub
 
-    Private Sub FormKC_Load(ByVal o As Object, ByVal e As System.EventArgs) Handles Me.Load
+    Private Sub EditService_Load(ByVal o As Object, ByVal e As System.EventArgs) Handles Me.Load
         ' On platforms other than Smartphone the lists become editable, so users can type values
         ' that are not in the list.
         If global_platform <> "Smartphone" Then
@@ -53,7 +52,7 @@ Public Class EditService
         lblTax.Text = "Tax: (" & currency_symbol & ")"
     End Sub
   
-    Private Sub mnuSaveKC(ByVal o As Object, ByVal e As System.EventArgs) Handles mnuSave.Click
+    Private Sub mnuSave_Click(ByVal o As Object, ByVal e As System.EventArgs) Handles mnuSave.Click
         Dim cmd As SqlCeCommand
         Dim sTemp As String, sTemp2 As String, sTemp3 As String, sTemp4 As String, sTemp5 As String
         Dim sVehicle As String
@@ -271,7 +270,7 @@ Public Class EditService
     ''' The hidden field mirrors the checkbox as "1" or "0", and that value is the one that gets
     ''' saved.
     ''' </summary>
-    Private Sub chkWarrantyCheckStateChanged(ByVal o As Object, ByVal e As System.EventArgs) Handles chkWarranty.CheckStateChanged
+    Private Sub chkWarranty_CheckStateChanged(ByVal o As Object, ByVal e As System.EventArgs) Handles chkWarranty.CheckStateChanged
         If Not chkWarranty.Checked Then
             txtWarranty.Text = "0"
         Else
@@ -282,6 +281,5 @@ Public Class EditService
     Private Sub mnuCancel_Click(ByVal o As Object, ByVal e As System.EventArgs) Handles mnuCancel.Click
         Me.Hide()
     End Sub
-#End Region
 
 End Class

@@ -23,18 +23,18 @@ Public Class EditTrip
     End Function
 
 
-    Private Sub trip_KeyDown(ByVal o As Object, ByVal KeyCode As KeyEventArgs)
+    Private Sub trip_KeyDown(ByVal o As Object, ByVal e As KeyEventArgs)
 
         Dim cbo As ComboBox = CType(o, ComboBox)
 
         ' While the list is open, the arrow keys move within the list.
         If is_combo_dropped(cbo) Then Exit Sub
 
-        If KeyCode.KeyCode = Keys.Down Then
-            KeyCode.Handled = True
-        ElseIf KeyCode.KeyCode = Keys.Up Then
+        If e.KeyCode = Keys.Down Then
+            e.Handled = True
+        ElseIf e.KeyCode = Keys.Up Then
             txtStartOdo.Focus()
-            KeyCode.Handled = True
+            e.Handled = True
         End If
 
     End Sub
@@ -55,7 +55,7 @@ Public Class EditTrip
     End Sub
 
 
-    Private Sub save_click(ByVal o As Object, ByVal e As EventArgs) Handles mnuSave.Click
+    Private Sub mnuSave_Click(ByVal o As Object, ByVal e As EventArgs) Handles mnuSave.Click
         Dim values(15) As String
 
         Dim status As Short
@@ -205,7 +205,7 @@ Public Class EditTrip
 
     End Sub
 
-    Private Sub cancel_click(ByVal o As Object, ByVal e As EventArgs) Handles mnuCancel.Click
+    Private Sub mnuCancel_Click(ByVal o As Object, ByVal e As EventArgs) Handles mnuCancel.Click
 
         Me.Hide()
 

@@ -2,7 +2,7 @@ Public Class Splash
 
 #Region "***** FORM FUNCTIONS *****"
     ' FORM LOAD - sets the controls
-    Private Sub Screen_Resize(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub Splash_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
 
         'SET FORM TITLE
         Me.Text = "AutoFile"

@@ -12,7 +12,7 @@ Partial Public Class Viewer
 
     End Sub
 
-    Private Sub mnuActionFx(ByVal o As Object, ByVal e As System.EventArgs) Handles MenuEdit.Click
+    Private Sub MenuEdit_Click(ByVal o As Object, ByVal e As System.EventArgs) Handles MenuEdit.Click
         Dim cmd As SqlCeCommand
         Dim col As Integer
         Dim key_name As String
@@ -324,12 +324,12 @@ Partial Public Class Viewer
     ''' <summary>
     ''' The viewer is hidden rather than closed, so the same instance is shown again later.
     ''' </summary>
-    Private Sub mnuBackFx(ByVal o As Object, ByVal e As System.EventArgs) Handles MenuBack.Click
+    Private Sub MenuBack_Click(ByVal o As Object, ByVal e As System.EventArgs) Handles MenuBack.Click
         MyList.Show()
         Me.Hide()
     End Sub
 
-    Private Sub mnuDeleteFx(ByVal o As Object, ByVal e As System.EventArgs) Handles MenuDelete.Click
+    Private Sub MenuDelete_Click(ByVal o As Object, ByVal e As System.EventArgs) Handles MenuDelete.Click
         Try
             Dim delete_col As Integer
 
