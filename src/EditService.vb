@@ -2,7 +2,7 @@ Imports System.Data.SqlServerCe
 
 Public Class EditService
 
-	Private Shared cp As EditService
+	Private Shared m_EditService As EditService
 
 	''' <summary>
 	''' One shared form is created on first use and reused afterwards. The scroll position is reset
@@ -10,13 +10,13 @@ Public Class EditService
 	''' </summary>
 	Public Shared Function Instance() As EditService
 		System.Windows.Forms.Cursor.Current = System.Windows.Forms.Cursors.WaitCursor
-		If cp Is Nothing Then
-			cp = New EditService
+		If m_EditService Is Nothing Then
+			m_EditService = New EditService
 		End If
-        cp.AutoScrollPosition = New System.Drawing.Point(0, 0)
+        m_EditService.AutoScrollPosition = New System.Drawing.Point(0, 0)
         System.Windows.Forms.Cursor.Current = System.Windows.Forms.Cursors.Default
 
-		Instance = cp
+		Instance = m_EditService
 	End Function
 
     ''' <summary>
@@ -54,18 +54,18 @@ Public Class EditService
   
     Private Sub mnuSave_Click(ByVal o As Object, ByVal e As System.EventArgs) Handles mnuSave.Click
         Dim cmd As SqlCeCommand
-        Dim sTemp As String, sTemp2 As String, sTemp3 As String, sTemp4 As String, sTemp5 As String
+        Dim service As String, remDate As String, remYear As String, remDay As String, remMonth As String
         Dim sVehicle As String
-        Dim fullkey As String, kcKeys(), komChar, sUnits As String
-        Dim iGrade As Short
-        Dim MyKey As String
+        Dim oldKey As String, fields(), fromLast, repeatUnits As String
+        Dim status As Short
+        Dim newKey As String
         Dim rs As SqlCeResultSet
-        Dim schedMiles, lastMiles As String, schedDate, lastDate As String
-        Dim iTemp As Integer
-        Dim tmpDbl As Single
+        Dim repeatDistOn, repeatDist As String, repeatTimeOn, repeatTime As String
+        Dim scheduleFound As Integer
+        Dim remOdometer As Single
         Dim sRemKey As String
 
-        sTemp = ""
+        service = ""
         ' Both fields are needed to build the record key and the reminder lookup.
         If txtOdometer.Text = "" Or cboService.Text = "" Then
             MsgBox("The service and odometer fields cannot be blank." & vbCrLf & vbCrLf & "Please enter an odometer reading and a service quantity.")
@@ -75,63 +75,63 @@ Public Class EditService
 
         System.Windows.Forms.Cursor.Current = System.Windows.Forms.Cursors.WaitCursor
 
-        ReDim kcKeys(16)
-        iGrade = CType(txtSTATUS.Text, Short)
-        fullkey = txtKey.Text
-        kcKeys(2) = cboService.Text
+        ReDim fields(16)
+        status = CType(txtSTATUS.Text, Short)
+        oldKey = txtKey.Text
+        fields(2) = cboService.Text
         If IsDBNull(dtDate.Value) Then
-            kcKeys(3) = ""
+            fields(3) = ""
         Else
             ' Zero-padded yyyyMMdd, so sorting these strings also sorts them by date.
-            kcKeys(3) = Format(dtDate.Value.Year, "0000") & Format(dtDate.Value.Month, "00") & Format(dtDate.Value.Day, "00")
+            fields(3) = Format(dtDate.Value.Year, "0000") & Format(dtDate.Value.Month, "00") & Format(dtDate.Value.Day, "00")
         End If
-        kcKeys(4) = txtOdometer.Text
-        kcKeys(5) = txtWarranty.Text
-        kcKeys(6) = txtTotal.Text
-        kcKeys(7) = txtParts.Text
-        kcKeys(8) = txtLabor.Text
-        kcKeys(9) = txtTax.Text
-        kcKeys(10) = cboCategory.Text
-        kcKeys(11) = cboVendor.Text
-        kcKeys(12) = cboPmtType.Text
-        kcKeys(13) = txtDesc.Text
-        kcKeys(14) = txtNotes.Text
+        fields(4) = txtOdometer.Text
+        fields(5) = txtWarranty.Text
+        fields(6) = txtTotal.Text
+        fields(7) = txtParts.Text
+        fields(8) = txtLabor.Text
+        fields(9) = txtTax.Text
+        fields(10) = cboCategory.Text
+        fields(11) = cboVendor.Text
+        fields(12) = cboPmtType.Text
+        fields(13) = txtDesc.Text
+        fields(14) = txtNotes.Text
 
         'here I am converting distance from kilometers back to miles
         If units_distance = "km" Then
             ' The odometer is always stored in miles. For example, 100 km / 1.609344 gives about
             ' 62.14.
-            kcKeys(4) = kcKeys(4) / m2km
+            fields(4) = fields(4) / m2km
         End If
 
         'now... construct the KEY
-        MyKey = MainForm.lstKeys.Items(MainForm.cboVehicles.SelectedIndex).ToString & "-" & invOdo(CSng(kcKeys(4))) & kcKeys(3) & CreateKey(kcKeys(2))
+        newKey = MainForm.lstKeys.Items(MainForm.cboVehicles.SelectedIndex).ToString & "-" & invOdo(CSng(fields(4))) & fields(3) & CreateKey(fields(2))
 
         ' The key is built from vehicle, odometer, date and service. If an edit changes any of
         ' these, the old row is deleted and the record is saved as a new one.
-        If modeFlag <> "Add" And MyKey <> fullkey Then
-            delete_record(fullkey, "AutoFileSDat")
+        If modeFlag <> "Add" And newKey <> oldKey Then
+            delete_record(oldKey, "AutoFileSDat")
             modeFlag = "Add"
         End If
 
         ' Decimal commas become dots before saving. The key has already been built at this point.
-        kcKeys(4) = Replace(kcKeys(4), ",", ".")
-        kcKeys(6) = Replace(kcKeys(6), ",", ".")
-        kcKeys(7) = Replace(kcKeys(7), ",", ".")
-        kcKeys(8) = Replace(kcKeys(8), ",", ".")
-        kcKeys(9) = Replace(kcKeys(9), ",", ".")
+        fields(4) = Replace(fields(4), ",", ".")
+        fields(6) = Replace(fields(6), ",", ".")
+        fields(7) = Replace(fields(7), ",", ".")
+        fields(8) = Replace(fields(8), ",", ".")
+        fields(9) = Replace(fields(9), ",", ".")
 
         'add or update??
         If modeFlag = "Add" Then
-            fullkey = MyKey
-            iGrade = 8
-            save_service("add", iGrade, fullkey, kcKeys(2), kcKeys(3), kcKeys(4), kcKeys(5), kcKeys(6), kcKeys(7), kcKeys(8), kcKeys(9), kcKeys(10), kcKeys(11), kcKeys(12), kcKeys(13), kcKeys(14))
+            oldKey = newKey
+            status = 8
+            save_service("add", status, oldKey, fields(2), fields(3), fields(4), fields(5), fields(6), fields(7), fields(8), fields(9), fields(10), fields(11), fields(12), fields(13), fields(14))
         Else
             ' Records with status 8 or 2 keep that status, and all others are marked 4.
-            If iGrade <> 8 And iGrade <> 2 Then
-                iGrade = 4 'Edit
+            If status <> 8 And status <> 2 Then
+                status = 4 'Edit
             End If
-            save_service("update", iGrade, fullkey, kcKeys(2), kcKeys(3), kcKeys(4), kcKeys(5), kcKeys(6), kcKeys(7), kcKeys(8), kcKeys(9), kcKeys(10), kcKeys(11), kcKeys(12), kcKeys(13), kcKeys(14))
+            save_service("update", status, oldKey, fields(2), fields(3), fields(4), fields(5), fields(6), fields(7), fields(8), fields(9), fields(10), fields(11), fields(12), fields(13), fields(14))
         End If
 
         If global_platform <> "Smartphone" Then
@@ -139,8 +139,8 @@ Public Class EditService
 
         'NOW- reset the last and next reminders
 
-        iTemp = 0
-        sTemp = cboService.Text
+        scheduleFound = 0
+        service = cboService.Text
         sVehicle = MainForm.lstKeys.Items(MainForm.cboVehicles.SelectedIndex).ToString
 
         cmd = New SqlCeCommand
@@ -148,35 +148,35 @@ Public Class EditService
         ' A schedule set for this vehicle ("vehicle~service") takes priority over the general
         ' service type. Its columns sit one position earlier than in AutoFileSTyp.
         cmd.CommandText = "SELECT * FROM AutoFileVeh WHERE REC_STATUS <> 2 AND Name=@name"
-        cmd.Parameters.AddWithValue("@name", sVehicle & "~" & sTemp)
+        cmd.Parameters.AddWithValue("@name", sVehicle & "~" & service)
         rs = cmd.ExecuteResultSet(ResultSetOptions.Scrollable Or ResultSetOptions.Updatable)
 
         If rs.HasRows Then
             rs.Read()
-            iTemp = 1
-            schedMiles = rs.Item(3).ToString
-            lastMiles = rs.Item(4).ToString
-            schedDate = rs.Item(5).ToString
-            lastDate = rs.Item(6).ToString
-            sUnits = rs.Item(7).ToString
-            komChar = rs.Item(8).ToString
+            scheduleFound = 1
+            repeatDistOn = rs.Item(3).ToString
+            repeatDist = rs.Item(4).ToString
+            repeatTimeOn = rs.Item(5).ToString
+            repeatTime = rs.Item(6).ToString
+            repeatUnits = rs.Item(7).ToString
+            fromLast = rs.Item(8).ToString
             rs.Close()
         Else
             rs.Close()
             cmd.Parameters.Clear()
             cmd.CommandText = "SELECT * FROM AutoFileSTyp WHERE REC_STATUS <> 2 AND [Key]=@key"
-            cmd.Parameters.AddWithValue("@key", sTemp)
+            cmd.Parameters.AddWithValue("@key", service)
             rs = cmd.ExecuteResultSet(ResultSetOptions.Scrollable Or ResultSetOptions.Updatable)
 
             If rs.HasRows Then
                 rs.Read()
-                iTemp = 1
-                schedMiles = rs.Item(4).ToString
-                lastMiles = rs.Item(5).ToString
-                schedDate = rs.Item(6).ToString
-                lastDate = rs.Item(7).ToString
-                sUnits = rs.Item(8).ToString
-                komChar = rs.Item(9).ToString
+                scheduleFound = 1
+                repeatDistOn = rs.Item(4).ToString
+                repeatDist = rs.Item(5).ToString
+                repeatTimeOn = rs.Item(6).ToString
+                repeatTime = rs.Item(7).ToString
+                repeatUnits = rs.Item(8).ToString
+                fromLast = rs.Item(9).ToString
             End If
             rs.Close()
         End If
@@ -187,70 +187,70 @@ Public Class EditService
         ' reminder replaces it.
         cmd.CommandText = "SELECT * FROM AutoFileSRem WHERE REC_STATUS <> 2 AND [Key] like @key AND [Service]=@service"
         cmd.Parameters.AddWithValue("@key", sVehicle & "%")
-        cmd.Parameters.AddWithValue("@service", sTemp)
+        cmd.Parameters.AddWithValue("@service", service)
         rs = cmd.ExecuteResultSet(ResultSetOptions.Scrollable Or ResultSetOptions.Updatable)
 
         If rs.HasRows Then
             rs.Read()
-            sTemp2 = rs.Item(4).ToString()
-            tmpDbl = rs.Item(5)
+            remDate = rs.Item(4).ToString()
+            remOdometer = rs.Item(5)
             delete_record(rs.Item(2).ToString, "AutoFileSRem")
         End If
 
         rs.Close()
 
-        If iTemp = 1 Then
+        If scheduleFound = 1 Then
 
             'SCHEDULED MILES
-            If schedMiles = "1" And Val(lastMiles) > 0 Then
+            If repeatDistOn = "1" And Val(repeatDist) > 0 Then
                 ' In "scheduled" mode the next reminder counts on from the previous one, if there
                 ' was one. Otherwise it counts from this service's odometer. For example, 30000
                 ' plus an interval of 5000 gives 35000.
-                If komChar <> "scheduled" Or tmpDbl = 0 Then
+                If fromLast <> "scheduled" Or remOdometer = 0 Then
                     ' The odometer has a point decimal by now, which Val reads in any locale.
-                    tmpDbl = Val(kcKeys(4))
+                    remOdometer = Val(fields(4))
                 End If
-                tmpDbl = tmpDbl + CSng(lastMiles)
+                remOdometer = remOdometer + CSng(repeatDist)
             Else
-                tmpDbl = 0
+                remOdometer = 0
             End If
 
             'SCHEDULED DATE
-            If schedDate = "1" And Val(lastDate) > 0 Then
-                If komChar <> "scheduled" Or sTemp2 = "" Then
-                    sTemp2 = kcKeys(3) 'sho sure ain't tryin' to do no datetime arithmatics here...
+            If repeatTimeOn = "1" And Val(repeatTime) > 0 Then
+                If fromLast <> "scheduled" Or remDate = "" Then
+                    remDate = fields(3) 'sho sure ain't tryin' to do no datetime arithmatics here...
                 End If
 
                 ' Months are added on the yyyyMMdd text and the day is kept. For example, month 11
                 ' plus 3 gives 14, so the year goes up by Int(13/12) = 1 and the month becomes (13
                 ' Mod 12) + 1 = 2.
-                If sUnits = "months" Then
-                    sTemp3 = sTemp2.Substring(0, 4)
-                    sTemp4 = sTemp2.Substring(6, 2)
-                    sTemp5 = sTemp2.Substring(4, 2)
-                    sTemp5 = Format(Val(sTemp5) + Val(lastDate), "00")
-                    If Val(sTemp5) > 12 Then
-                        sTemp3 = Format(Val(sTemp3) + Int((Val(sTemp5) - 1) / 12), "0000")
-                        sTemp5 = Format(((Val(sTemp5) - 1) Mod 12) + 1, "00")
+                If repeatUnits = "months" Then
+                    remYear = remDate.Substring(0, 4)
+                    remDay = remDate.Substring(6, 2)
+                    remMonth = remDate.Substring(4, 2)
+                    remMonth = Format(Val(remMonth) + Val(repeatTime), "00")
+                    If Val(remMonth) > 12 Then
+                        remYear = Format(Val(remYear) + Int((Val(remMonth) - 1) / 12), "0000")
+                        remMonth = Format(((Val(remMonth) - 1) Mod 12) + 1, "00")
                     End If
-                    sTemp2 = sTemp3 & sTemp5 & sTemp4
+                    remDate = remYear & remMonth & remDay
                 Else
-                    If sUnits = "weeks" Then
+                    If repeatUnits = "weeks" Then
                         ' Weeks are turned into days and then added through JDNumFor and DateFor.
-                        lastDate = Format(Val(lastDate) * 7, "0")
+                        repeatTime = Format(Val(repeatTime) * 7, "0")
                     End If
-                    sTemp2 = DateFor(JDNumFor(sTemp2) + Val(lastDate))
+                    remDate = DateFor(JDNumFor(remDate) + Val(repeatTime))
                 End If
             Else
                 'they may have entered miles, but no date...  therefore, no date reminder!
-                sTemp2 = ""
+                remDate = ""
             End If
 
             ' A reminder is saved only when it has a mileage or a date. The miles are padded to
             ' six digits in the key, so 35000 becomes "035000", and saved with a point decimal.
-            If tmpDbl > 0 Or sTemp2 <> "" Then
-                sRemKey = sVehicle & "~" & Format(tmpDbl, "000000") & sTemp2 & CreateKey(sTemp)
-                save_service_rem("add", 8, sRemKey, sTemp, sTemp2, Replace(CStr(tmpDbl), ",", "."))
+            If remOdometer > 0 Or remDate <> "" Then
+                sRemKey = sVehicle & "~" & Format(remOdometer, "000000") & remDate & CreateKey(service)
+                save_service_rem("add", 8, sRemKey, service, remDate, Replace(CStr(remOdometer), ",", "."))
             End If
         End If
 
