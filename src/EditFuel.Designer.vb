@@ -455,6 +455,6 @@ Partial Class EditFuel
     Public WithEvents txtKey As System.Windows.Forms.TextBox
     Public WithEvents txtSTATUS As System.Windows.Forms.TextBox
     Friend WithEvents txtEcon As System.Windows.Forms.Label
-    Private Shared m As EditFuel
+    Private Shared m_EditFuel As EditFuel
 
 End Class

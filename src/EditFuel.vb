@@ -8,12 +8,12 @@ Public Class EditFuel
     ''' </summary>
     Public Shared Function Instance() As EditFuel
         System.Windows.Forms.Cursor.Current = System.Windows.Forms.Cursors.WaitCursor
-        If m Is Nothing Then
-            m = New EditFuel
+        If m_EditFuel Is Nothing Then
+            m_EditFuel = New EditFuel
         End If
-        m.AutoScrollPosition = New System.Drawing.Point(0, 0)
+        m_EditFuel.AutoScrollPosition = New System.Drawing.Point(0, 0)
         System.Windows.Forms.Cursor.Current = System.Windows.Forms.Cursors.Default
-        Instance = m
+        Instance = m_EditFuel
     End Function
 
     Public Sub New()
@@ -129,15 +129,11 @@ Public Class EditFuel
             sUpdateKey = sKey
             ' New records always get status 8.
             sSTATUS = 8
-            Call save_fuel("add", sSTATUS, sUpdateKey, fields(2), fields(3), fields(4), fields(5), fields( _
-            6), fields(7), fields(8), fields(9), fields(10), fields(11), fields(12), fields(13), fields(14), fields(15))
+            Call save_fuel("add", sSTATUS, sUpdateKey, fields(2), fields(3), fields(4), fields(5), fields(6), fields(7), fields(8), fields(9), fields(10), fields(11), fields(12), fields(13), fields(14), fields(15))
         Else
             ' Status 8 or 2 is kept on update. Any other status becomes 4.
             If Not (sSTATUS = 8) And Not (sSTATUS = 2) Then sSTATUS = 4
-            Call save_fuel("update", sSTATUS, sUpdateKey, fields(2), fields(3), fields(4), fields(5), fields( _
-            6), fields(7), fields(8), fields(9), fields(10), fields(11), fields(12), fields(13), fields(14), fields(15))
-        End If
-        If global_platform <> "Smartphone" Then
+            Call save_fuel("update", sSTATUS, sUpdateKey, fields(2), fields(3), fields(4), fields(5), fields(6), fields(7), fields(8), fields(9), fields(10), fields(11), fields(12), fields(13), fields(14), fields(15))
         End If
         MyViewer.Hide()
         System.Windows.Forms.Cursor.Current = System.Windows.Forms.Cursors.Default
@@ -167,7 +163,7 @@ Public Class EditFuel
         End If
 
         If Me.txtQty.Text <> "" And Me.txtTrip.Text <> "" Then
-            Me.txtEcon.Text = calc_econ(CDbl(Val(Me.txtQty.Text)), CDbl(Val(Me.txtTrip.Text)))
+            Me.txtEcon.Text = calc_econ(Val(Me.txtQty.Text), Val(Me.txtTrip.Text))
         End If
 
     End Sub
@@ -189,7 +185,7 @@ Public Class EditFuel
 
     Private Sub txtTrip_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtTrip.TextChanged
         If Me.txtQty.Text <> "" And Me.txtTrip.Text <> "" Then
-            Me.txtEcon.Text = calc_econ(CDbl(Val(Me.txtQty.Text)), CDbl(Val(Me.txtTrip.Text)))
+            Me.txtEcon.Text = calc_econ(Val(Me.txtQty.Text), Val(Me.txtTrip.Text))
         End If
     End Sub
 
@@ -204,7 +200,7 @@ Public Class EditFuel
     Private Sub txtQty_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtQty.TextChanged
         'record the last parameter edited, used to calculate the values below
         If Me.txtQty.Text <> "" And Me.txtTrip.Text <> "" Then
-            Me.txtEcon.Text = calc_econ(CDbl(Val(Me.txtQty.Text)), CDbl(Val(Me.txtTrip.Text)))
+            Me.txtEcon.Text = calc_econ(Val(Me.txtQty.Text), Val(Me.txtTrip.Text))
         End If
         If Me.txtQty.Text <> "" And Me.txtCostQty.Text <> "" Then
             If sLastChanged = "" Or sLastChanged = "cost" Then

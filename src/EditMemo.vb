@@ -37,13 +37,10 @@ Cursor.Current = Cursors.WaitCursor
 
     Private Sub mnuSave_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles mnuSave.Click
 
-        Dim ctrlArray(4) As String
-        Dim action As String
         Dim status As Int16
         Dim id As String
         Dim memo As String
         Dim keyValue As String
-        Dim message As String = ""
 
         If txtTitle.Text = "" Then
 
@@ -59,7 +56,7 @@ Cursor.Current = Cursors.WaitCursor
 
             id = txtTitle.Text
 
-            ctrlArray(3) = txtMemo.Text
+            memo = txtMemo.Text
 
             keyValue = txtKey.Text
 
@@ -77,7 +74,7 @@ Cursor.Current = Cursors.WaitCursor
 
                 status = 8
 
-                save_memo("add", status, id, ctrlArray(3))
+                save_memo("add", status, id, memo)
 
             Else
 
@@ -86,7 +83,7 @@ Cursor.Current = Cursors.WaitCursor
                     status = 4
                 End If
 
-                save_memo("update", status, id, ctrlArray(3))
+                save_memo("update", status, id, memo)
 
             End If
 

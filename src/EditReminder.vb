@@ -6,13 +6,10 @@ Public Class EditReminder
     ''' </summary>
     Public Shared Function Instance() As EditReminder
         Cursor.Current = Cursors.WaitCursor
-        Dim ret As EditReminder
         If m_EditReminder Is Nothing Then
             m_EditReminder = New EditReminder
         End If
-
-        ret = m_EditReminder
-        ret.AutoScrollPosition = New Point(0, 0)
+        m_EditReminder.AutoScrollPosition = New Point(0, 0)
         Cursor.Current = Cursors.Default
         Return m_EditReminder
     End Function
@@ -44,9 +41,7 @@ Public Class EditReminder
         Dim tmpStatus As Short
         Dim tmpOrigKey As String
         Dim tmpKey As String
-        Dim sstr1 As String
 
-        sstr1 = ""
         If (Me.txtOdometer.Text = "") Or (Me.cboService.Text = "") Then
             MsgBox("The service and odometer fields cannot be blank." & vbCrLf & vbCrLf & "Please select a service and enter an odometer reading.", MsgBoxStyle.OkOnly, Nothing)
             Me.txtOdometer.Focus()
@@ -102,8 +97,6 @@ Public Class EditReminder
                 tmpStatus = 4
             End If
             save_service_rem("update", tmpStatus, tmpOrigKey, tmpStr(2), tmpStr(3), tmpStr(4))
-        End If
-        If global_platform <> "Smartphone" Then
         End If
 
         'Close form

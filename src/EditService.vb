@@ -134,8 +134,6 @@ Public Class EditService
             save_service("update", status, oldKey, fields(2), fields(3), fields(4), fields(5), fields(6), fields(7), fields(8), fields(9), fields(10), fields(11), fields(12), fields(13), fields(14))
         End If
 
-        If global_platform <> "Smartphone" Then
-        End If
 
         'NOW- reset the last and next reminders
 

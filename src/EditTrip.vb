@@ -4,7 +4,6 @@ Imports System
 Imports System.Data.SqlServerCe
 Imports System.Windows.Forms
 Imports System.Drawing
-Imports System.Object
 
 
 Public Class EditTrip
@@ -60,10 +59,7 @@ Public Class EditTrip
 
         Dim status As Short
 
-        Dim odoString, newKey, oldKey As String
-
-
-        odoString = ""
+        Dim newKey, oldKey As String
 
 
         ' validate input if hit save button
@@ -177,12 +173,6 @@ Public Class EditTrip
                       values(8), values(9), values(10), values(11), values(12), values(13), values(14), values(15))
         End If
 
-
-        If global_platform = "Smartphone" Then
-
-        Else
-
-        End If
 
         MyViewer.Hide()
 
