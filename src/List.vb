@@ -5,30 +5,30 @@ Public Class List
     Private Sub EditMe()
         Dim sdrRec As SqlCeResultSet
         Dim cmdGet As SqlCeCommand
-        Dim i As Integer
+        Dim keyCol As Integer
         Dim gridTitle As String
-        Dim S As String
-        Dim D As Date
-        Dim DW As Date
+        Dim dateText As String
+        Dim recDate As Date
+        Dim endDate As Date
 
         Try
             Cursor.Current = Cursors.WaitCursor
-            i = 1
+            keyCol = 1
             gridTitle = ""
-            ' The table name in Tag decides the layout. i is the grid column that holds the
+            ' The table name in Tag decides the layout. keyCol is the grid column that holds the
             ' record's Key: column 4 for fuel and trip lists, 3 for service lists. Memo lists have
             ' no Key lookup here.
             If MyList.Tag.ToString = "AutoFileFuel" Then
-                i = 4
+                keyCol = 4
                 gridTitle = "Fuel Record"
             ElseIf MyList.Tag.ToString = "AutoFileTrip" Then
-                i = 4
+                keyCol = 4
                 gridTitle = "Trip Record"
             ElseIf MyList.Tag.ToString = "AutoFileSDat" Then
-                i = 3
+                keyCol = 3
                 gridTitle = "Service Record"
             ElseIf MyList.Tag.ToString = "AutoFileSRem" Then
-                i = 3
+                keyCol = 3
                 gridTitle = "Service Reminder"
             Else
                 gridTitle = "Memo Record"
@@ -39,7 +39,7 @@ Public Class List
                 ' Only the value is a parameter. The table name comes from Tag and is joined into
                 ' the SQL text, so Tag must hold one of the expected table names.
                 cmdGet.CommandText = "SELECT * FROM " & MyList.Tag.ToString & " WHERE REC_STATUS <> 2 AND [Key]=@Value"
-                cmdGet.Parameters.Add(New SqlCeParameter("@Value", c1GridMain.GetData(c1GridMain.Row, i).ToString))
+                cmdGet.Parameters.Add(New SqlCeParameter("@Value", c1GridMain.GetData(c1GridMain.Row, keyCol).ToString))
             Else
                 ' Memos are found by their Title, taken from grid column 0. If several memos share
                 ' a title, only the first row read is shown.
@@ -56,12 +56,12 @@ Public Class List
                     ' Dates are stored as 8-character yyyyMMdd strings. The month check only stops
                     ' months 13 to 99 from reaching the Date constructor. A bad day value still
                     ' throws into the Catch.
-                    S = sdrRec(3).ToString
-                    If S.Length = 8 AndAlso Val(S.Substring(4, 2)) < 13 Then
-                        D = New Date(CInt(S.Substring(0, 4)), CInt(S.Substring(4, 2)), CInt(S.Substring(6, 2)))
+                    dateText = sdrRec(3).ToString
+                    If dateText.Length = 8 AndAlso Val(dateText.Substring(4, 2)) < 13 Then
+                        recDate = New Date(CInt(dateText.Substring(0, 4)), CInt(dateText.Substring(4, 2)), CInt(dateText.Substring(6, 2)))
                         ' "d" formats as the device's short date pattern, so the order of day and
                         ' month follows the regional settings.
-                        MyViewer.txtViewer.Text += "Date: " & Format(D, "d") & vbCrLf
+                        MyViewer.txtViewer.Text += "Date: " & Format(recDate, "d") & vbCrLf
                     End If
                     ' Distances are stored in miles and converted only for display. For example,
                     ' 100 mi * 1.609344 = 160.9 km. "000000" pads and rounds the odometer, so
@@ -143,17 +143,17 @@ Public Class List
                         End If
                     End If
                 ElseIf gridTitle = "Trip Record" Then
-                    S = sdrRec(3).ToString
-                    If S.Length = 8 AndAlso Val(S.Substring(4, 2)) < 13 Then
-                        D = New Date(CInt(S.Substring(0, 4)), CInt(S.Substring(4, 2)), CInt(S.Substring(6, 2)))
-                        MyViewer.txtViewer.Text += "Start Date: " & Format(D, "d") & vbCrLf
+                    dateText = sdrRec(3).ToString
+                    If dateText.Length = 8 AndAlso Val(dateText.Substring(4, 2)) < 13 Then
+                        recDate = New Date(CInt(dateText.Substring(0, 4)), CInt(dateText.Substring(4, 2)), CInt(dateText.Substring(6, 2)))
+                        MyViewer.txtViewer.Text += "Start Date: " & Format(recDate, "d") & vbCrLf
                     End If
                     ' Start and end times are shown as stored strings, not parsed.
                     MyViewer.txtViewer.Text += "Start Time: " & sdrRec(4).ToString & vbCrLf
-                    S = sdrRec(5).ToString
-                    If S.Length = 8 AndAlso Val(S.Substring(4, 2)) < 13 Then
-                        DW = New Date(CInt(S.Substring(0, 4)), CInt(S.Substring(4, 2)), CInt(S.Substring(6, 2)))
-                        MyViewer.txtViewer.Text += "End Date: " & Format(DW, "d") & vbCrLf
+                    dateText = sdrRec(5).ToString
+                    If dateText.Length = 8 AndAlso Val(dateText.Substring(4, 2)) < 13 Then
+                        endDate = New Date(CInt(dateText.Substring(0, 4)), CInt(dateText.Substring(4, 2)), CInt(dateText.Substring(6, 2)))
+                        MyViewer.txtViewer.Text += "End Date: " & Format(endDate, "d") & vbCrLf
                     End If
                     MyViewer.txtViewer.Text += "End Time: " & sdrRec(6).ToString & vbCrLf
                     MyViewer.txtViewer.Text += "Duration: " & sdrRec(7).ToString & vbCrLf
@@ -193,12 +193,12 @@ Public Class List
                     End If
                 ElseIf gridTitle = "Service Record" Then
                     MyViewer.txtViewer.Text += "Service: " & sdrRec(3).ToString & vbCrLf
-                    S = sdrRec(4).ToString
+                    dateText = sdrRec(4).ToString
                     ' In the service tables the date is in column 4, because the service name
                     ' takes column 3.
-                    If S.Length = 8 AndAlso Val(S.Substring(4, 2)) < 13 Then
-                        D = New Date(CInt(S.Substring(0, 4)), CInt(S.Substring(4, 2)), CInt(S.Substring(6, 2)))
-                        MyViewer.txtViewer.Text += "Date: " & Format(D, "d") & vbCrLf
+                    If dateText.Length = 8 AndAlso Val(dateText.Substring(4, 2)) < 13 Then
+                        recDate = New Date(CInt(dateText.Substring(0, 4)), CInt(dateText.Substring(4, 2)), CInt(dateText.Substring(6, 2)))
+                        MyViewer.txtViewer.Text += "Date: " & Format(recDate, "d") & vbCrLf
                     End If
                     If units_distance = "km" Then
                         MyViewer.txtViewer.Text += "Odometer: " & Format(CType(sdrRec(5), Double) * m2km, "000000") & " " & units_distance & vbCrLf
@@ -258,10 +258,10 @@ Public Class List
                     End If
                 ElseIf gridTitle = "Service Reminder" Then
                     MyViewer.txtViewer.Text += "Service: " & sdrRec(3).ToString & vbCrLf
-                    S = sdrRec(4).ToString
-                    If S.Length = 8 AndAlso Val(S.Substring(4, 2)) < 13 Then
-                        D = New Date(CInt(S.Substring(0, 4)), CInt(S.Substring(4, 2)), CInt(S.Substring(6, 2)))
-                        MyViewer.txtViewer.Text += "Due (Date): " & Format(D, "d") & vbCrLf
+                    dateText = sdrRec(4).ToString
+                    If dateText.Length = 8 AndAlso Val(dateText.Substring(4, 2)) < 13 Then
+                        recDate = New Date(CInt(dateText.Substring(0, 4)), CInt(dateText.Substring(4, 2)), CInt(dateText.Substring(6, 2)))
+                        MyViewer.txtViewer.Text += "Due (Date): " & Format(recDate, "d") & vbCrLf
                     End If
                     If units_distance = "km" Then
                         MyViewer.txtViewer.Text += "Due (Odometer): " & Format(CType(sdrRec(5), Double) * m2km, "000000") & " " & units_distance & vbCrLf

@@ -8,7 +8,7 @@ Public Class MasterEdit
 
     Private Sub MenuSave_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuSave.Click
         Try
-            Dim strSTATUS As Int16
+            Dim status As Int16
             Dim strTable As String
             If txtMaster.Text = "" Then
                 MsgBox("The first field cannot be blank.")
@@ -24,16 +24,16 @@ Public Class MasterEdit
                 ' parameter; the table name comes from get_table.
                 sel.CommandText = ("SELECT [Key] FROM " & strTable & " WHERE REC_STATUS <> 2 AND [Key]=@Key")
                 sel.Parameters.AddWithValue("@Key", CreateKey(txtMaster.Text))
-                Dim cer As SqlCeDataReader = sel.ExecuteResultSet(ResultSetOptions.Scrollable Or ResultSetOptions.Insensitive)
-                If cer.HasRows = True Then
-                    cer.Close()
+                Dim rdr As SqlCeDataReader = sel.ExecuteResultSet(ResultSetOptions.Scrollable Or ResultSetOptions.Insensitive)
+                If rdr.HasRows = True Then
+                    rdr.Close()
                     MsgBox("This item is a duplicate. Please enter a unique item name.")
                     txtMaster.Focus()
                     Exit Sub
                 End If
-                cer.Close()
+                rdr.Close()
             End If
-            strSTATUS = CShort(txtSTATUS.Text)
+            status = CShort(txtSTATUS.Text)
             ' The key is built from the name, so renaming an entry deletes the old row and re-adds
             ' it under the new key.
             If (modeFlag <> "Add") And (txtKey.Text <> CreateKey(txtMaster.Text)) Then
@@ -42,12 +42,12 @@ Public Class MasterEdit
             End If
             If modeFlag = "Add" Or txtKey.Text = "" Then
                 ' Everything saved through the add path gets status 8.
-                strSTATUS = 8
-                add_to_master_list(strTable, "add", strSTATUS, AutoFileModule.MyMasterEdit.txtMaster.Text, AutoFileModule.MyMasterEdit.txtPhone.Text, AutoFileModule.MyMasterEdit.txtAddress.Text, AutoFileModule.MyMasterEdit.txtNotes.Text, "", "", "", "", "", "", "", "", "") 'new record
+                status = 8
+                add_to_master_list(strTable, "add", status, AutoFileModule.MyMasterEdit.txtMaster.Text, AutoFileModule.MyMasterEdit.txtPhone.Text, AutoFileModule.MyMasterEdit.txtAddress.Text, AutoFileModule.MyMasterEdit.txtNotes.Text, "", "", "", "", "", "", "", "", "") 'new record
             Else
                 ' Statuses 8 and 2 stay as they are; any other becomes 4.
-                If (strSTATUS <> 8) And (strSTATUS <> 2) Then strSTATUS = 4
-                add_to_master_list(strTable, "update", strSTATUS, AutoFileModule.MyMasterEdit.txtMaster.Text, AutoFileModule.MyMasterEdit.txtPhone.Text, AutoFileModule.MyMasterEdit.txtAddress.Text, AutoFileModule.MyMasterEdit.txtNotes.Text, "", "", "", "", "", "", "", "", "")
+                If (status <> 8) And (status <> 2) Then status = 4
+                add_to_master_list(strTable, "update", status, AutoFileModule.MyMasterEdit.txtMaster.Text, AutoFileModule.MyMasterEdit.txtPhone.Text, AutoFileModule.MyMasterEdit.txtAddress.Text, AutoFileModule.MyMasterEdit.txtNotes.Text, "", "", "", "", "", "", "", "", "")
             End If
             ' A table not listed here is saved, but no list is reloaded.
             Select Case strTable

@@ -197,22 +197,22 @@ Public Class MasterList
 
     Private Sub MasterList_Labels()
         'set up labels and visibility for master tables
-        Dim xflag As Boolean
+        Dim showFields As Boolean
         ' Only these tables fill phone, address and notes from columns 4 to 6. For the rest, those
         ' fields are hidden.
         If Me.Tag.ToString = "vendor" Or Me.Tag.ToString = "for" Or Me.Tag.ToString = "destination" Then
-            xflag = True
+            showFields = True
         Else
-            xflag = False
+            showFields = False
         End If
         'set labels and visibility for master table
         MyMasterEdit.lblMaster.Text = Me.Tag.ToString.Substring(0, 1).ToUpper + Me.Tag.ToString.Substring(1, Me.Tag.ToString.Length - 1) + ":"
-        MyMasterEdit.lblField1.Visible = xflag
-        MyMasterEdit.txtPhone.Visible = xflag
-        MyMasterEdit.lblField2.Visible = xflag
-        MyMasterEdit.txtAddress.Visible = xflag
-        MyMasterEdit.lblField3.Visible = xflag
-        MyMasterEdit.txtNotes.Visible = xflag
+        MyMasterEdit.lblField1.Visible = showFields
+        MyMasterEdit.txtPhone.Visible = showFields
+        MyMasterEdit.lblField2.Visible = showFields
+        MyMasterEdit.txtAddress.Visible = showFields
+        MyMasterEdit.lblField3.Visible = showFields
+        MyMasterEdit.txtNotes.Visible = showFields
 
     End Sub
 

@@ -24,8 +24,8 @@ Public Class MasterService
     Private Sub MenuSave_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuSave.Click
         Try
             Dim distanceValue As String
-            Dim stype As Short
-            Dim ttyp As String
+            Dim status As Short
+            Dim strTable As String
 
 
             If txtMaster.Text = "" Then
@@ -35,13 +35,13 @@ Public Class MasterService
             End If
 
             'validate for duplicate service name
-            ttyp = "AutoFileSTyp"
+            strTable = "AutoFileSTyp"
             If modeFlag = "Add" Or Not txtKey.Text = CreateKey(txtMaster.Text) Then
                 Dim cmd1 As New SqlCeCommand
                 cmd1.Connection = conn
                 ' Rows with REC_STATUS 2 are not counted as duplicates. The check runs for a new
                 ' service and for a rename that changes the key.
-                cmd1.CommandText = "SELECT [Service] FROM " & ttyp & " WHERE REC_STATUS <> 2 AND [Service]=@service"
+                cmd1.CommandText = "SELECT [Service] FROM " & strTable & " WHERE REC_STATUS <> 2 AND [Service]=@service"
                 cmd1.Parameters.Add(New SqlCeParameter("@service", txtMaster.Text))
                 Dim rs1 As SqlCeDataReader = cmd1.ExecuteResultSet(ResultSetOptions.Scrollable Or ResultSetOptions.Insensitive)
                 If rs1.HasRows Then
@@ -54,11 +54,11 @@ Public Class MasterService
                 End If
             End If
 
-            stype = txtSTATUS.Text
+            status = txtSTATUS.Text
             ' When an edited name no longer yields the stored key, the old record is deleted and
             ' the entry is saved as a new one.
             If Not modeFlag = "Add" And Not txtKey.Text = CreateKey(txtMaster.Text) Then
-                delete_record(txtKey.Text, ttyp)
+                delete_record(txtKey.Text, strTable)
                 modeFlag = "Add"
             End If
 
@@ -76,16 +76,16 @@ Public Class MasterService
             'save transaction
             If modeFlag = "Add" Or txtKey.Text = "" Then 'if adding a transaction
                 ' A new entry always gets status 8, whatever txtSTATUS held.
-                stype = 8
-                add_to_master_list(ttyp, "add", stype, txtMaster.Text, Format$(chkRepeatDist.CheckState, ""), _
+                status = 8
+                add_to_master_list(strTable, "add", status, txtMaster.Text, Format$(chkRepeatDist.CheckState, ""), _
                                    distanceValue, Format$(chkRepeatTime.CheckState, ""), _
                                    txtTime.Text, cboTime.Text, cboRepeatFrom.Text, txtNotes.Text, "", "", "", "", "")
             Else 'if updating a transaction
                 ' An update keeps status 8 or 2 as it is. Any other status becomes 4.
-                If Not stype = 8 And Not stype = 2 Then
-                    stype = 4
+                If Not status = 8 And Not status = 2 Then
+                    status = 4
                 End If
-                add_to_master_list(ttyp, "update", stype, txtMaster.Text, Format$(chkRepeatDist.CheckState, ""), _
+                add_to_master_list(strTable, "update", status, txtMaster.Text, Format$(chkRepeatDist.CheckState, ""), _
                                    distanceValue, Format$(chkRepeatTime.CheckState, ""), _
                                    txtTime.Text, cboTime.Text, cboRepeatFrom.Text, txtNotes.Text, "", "", "", "", "")
             End If

@@ -6,22 +6,22 @@ Public Class MasterVehicle
 
     Private Sub MenuSave_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuSave.Click
         Try
-            Dim strSTATUS As Int16
+            Dim status As Int16
             If txtMaster.Text = "" Then
                 MsgBox("The vehicle name cannot be blank.")
                 txtMaster.Focus()
                 Exit Sub
             End If
-            strSTATUS = CShort(txtSTATUS.Text)
+            status = CShort(txtSTATUS.Text)
             If modeFlag = "Add" Then
                 ' New vehicles get status 8.
-                strSTATUS = 8
-            ElseIf (strSTATUS <> 8) And (strSTATUS <> 2) Then
+                status = 8
+            ElseIf (status <> 8) And (status <> 2) Then
                 ' Statuses 8 and 2 stay as they are; any other becomes 4.
-                strSTATUS = 4
+                status = 4
             End If
             ' The vehicle is found by its VehID on update; an add gets a new one.
-            add_to_master_list("AutoFileVeh", If(modeFlag = "Add", "add", "update"), strSTATUS, txtMaster.Text, txtYear.Text, _
+            add_to_master_list("AutoFileVeh", If(modeFlag = "Add", "add", "update"), status, txtMaster.Text, txtYear.Text, _
                                txtMake.Text, txtModel.Text, txtOdometer.Text, txtVIN.Text, txtPlate.Text, cboFuel.Text, _
                                cboOil.Text, txtTires.Text, txtNotes.Text, txtInsurance.Text, vehID:=txtKey.Text)
             load_vehicles()
