@@ -246,7 +246,6 @@ Module AutoFileModule
 
 
             Dim sql As String
-            Dim rows As Integer
             If tempType = "add" Then
 
                 ' The extras are positional and their meaning depends on the table. For vehicles,
@@ -293,7 +292,7 @@ Module AutoFileModule
                     & ")"
                 End If
                 Dim addCom As New SqlCeCommand(sql, conn)
-                rows = addCom.ExecuteNonQuery
+                addCom.ExecuteNonQuery()
             Else
                 If table_name = "AutoFileVeh" Then
                     sql = "UPDATE " & table_name & " SET REC_STATUS='" & tempStatus & "', [Name]='" & item & "', " _
@@ -315,7 +314,7 @@ Module AutoFileModule
                     & "WHERE REC_STATUS <> 2 AND [Key]='" & tempKey & "'"
                 End If
                 Dim updateCom As New SqlCeCommand(sql, conn)
-                rows = updateCom.ExecuteNonQuery
+                updateCom.ExecuteNonQuery()
             End If
 
         Catch ex As Exception
@@ -708,7 +707,7 @@ Module AutoFileModule
             If CDbl(tempOdo) > CDbl(testRdr1.Item(0)) Then
                 Dim updSQL As String = "UPDATE AutoFileVeh SET [Odometer]='" & tempOdo & "' WHERE REC_STATUS <> 2 AND [Name]='" & tempName & "'"
                 Dim updCom As New SqlCeCommand(updSQL, conn)
-                Dim updRows As Integer = updCom.ExecuteNonQuery
+                updCom.ExecuteNonQuery()
             End If
         End If
 
@@ -747,7 +746,7 @@ Module AutoFileModule
                 ' The reader is closed before the same command object is reused to run the delete
                 ' or update.
                 tempRdr.Close()
-                Dim tempRows As Integer = tempCom.ExecuteNonQuery
+                tempCom.ExecuteNonQuery()
             Else
                 tempRdr.Close()
             End If
@@ -803,7 +802,7 @@ Module AutoFileModule
             End If
 
             Dim saveCommand As New SqlCeCommand(SQL, conn)
-            Dim rows As Integer = saveCommand.ExecuteNonQuery
+            saveCommand.ExecuteNonQuery()
 
         Catch ex As Exception
             ShowError(ex)
@@ -856,7 +855,7 @@ Module AutoFileModule
             End If
 
             Dim saveCommand As New SqlCeCommand(SQL, conn)
-            Dim rows As Integer = saveCommand.ExecuteNonQuery
+            saveCommand.ExecuteNonQuery()
 
         Catch ex As Exception
             ShowError(ex)
@@ -909,7 +908,7 @@ Module AutoFileModule
             End If
 
             Dim saveCommand As New SqlCeCommand(SQL, conn)
-            Dim rows As Integer = saveCommand.ExecuteNonQuery
+            saveCommand.ExecuteNonQuery()
 
         Catch ex As Exception
             ShowError(ex)
@@ -948,7 +947,7 @@ Module AutoFileModule
             If tempType <> "add" Then
                 saveCommand.Parameters.Add(New SqlCeParameter("@whereKey", tempKey))
             End If
-            Dim rows As Integer = saveCommand.ExecuteNonQuery
+            saveCommand.ExecuteNonQuery()
 
         Catch ex As Exception
             ShowError(ex)
@@ -980,7 +979,7 @@ Module AutoFileModule
             End If
 
             Dim saveCommand As New SqlCeCommand(SQL, conn)
-            Dim rows As Integer = saveCommand.ExecuteNonQuery
+            saveCommand.ExecuteNonQuery()
 
         Catch ex As Exception
             ShowError(ex)

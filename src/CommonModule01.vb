@@ -16,7 +16,7 @@ Module CommonModule01
     Public Class PlatformDetector
         Public Declare Function SystemParametersInfo Lib "Coredll.dll" (ByVal uiAction As UInt32, ByVal uiParam As UInt32, ByVal pvParam As StringBuilder, ByVal fWinIni As UInt32) As Boolean
 
-        Private Shared mb As UInt32 = 257
+        Private Shared spiGetPlatformType As UInt32 = 257
         Public Shared Function GetPlatform() As Platform
             Dim thisPlatform As Platform = Platform.Unknown
             Select Case Environment.OSVersion.Platform
@@ -35,11 +35,11 @@ Module CommonModule01
             Dim dev_plat As Platform = Platform.WindowsCE
             Dim strParam As StringBuilder = New StringBuilder(200)
             ' The 200 passed here must match the StringBuilder capacity.
-            SystemParametersInfo(mb, 200, strParam, 0)
-            Dim MB2 As String = strParam.ToString()
+            SystemParametersInfo(spiGetPlatformType, 200, strParam, 0)
+            Dim platformType As String = strParam.ToString()
             ' Only the exact strings "PocketPC" and "SmartPhone" are told apart; any other result
             ' stays WindowsCE.
-            Select Case MB2
+            Select Case platformType
                 Case "PocketPC"
                     dev_plat = Platform.PocketPC
                 Case "SmartPhone"
@@ -498,7 +498,7 @@ Module CommonModule01
                 End If
                 Dim cmd As SqlCeCommand = New SqlCeCommand(sqlQuery, conn)
                 cmd.Parameters.Add(New SqlCeParameter("@key", If(key, "")))
-                Dim row_cnt As Integer = cmd.ExecuteNonQuery
+                cmd.ExecuteNonQuery()
             End If
         Catch ex As Exception
             CommonModule01.ShowError(ex)
